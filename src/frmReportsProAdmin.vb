@@ -1,0 +1,226 @@
+Partial Public Class frmReportsProAdmin
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents txtReportName As System.Windows.Forms.TextBox
+    Friend WithEvents txtReportID As System.Windows.Forms.TextBox
+    Friend WithEvents cmdSave As System.Windows.Forms.Button
+    Friend WithEvents txtSQL As System.Windows.Forms.RichTextBox
+    Friend WithEvents txtReportFileName As System.Windows.Forms.TextBox
+    Friend WithEvents lblFileSize As System.Windows.Forms.Label
+    Friend WithEvents lblModDate As System.Windows.Forms.Label
+    Friend WithEvents flxViews As System.Windows.Forms.DataGridView
+    Friend WithEvents flxDisplayOrder As System.Windows.Forms.DataGridView
+
+#Region "File Handling"
+
+    Private Sub cmdSaveAs_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+        Dim I As Integer
+        Dim SaveAs As String
+        Dim Sql As String = ""
+        Dim strValidChars As String
+
+        ' An empty reply also means the user pressed Cancel, so the empty check below ends the
+        ' copy without a message.
+        SaveAs = InputBox("Please enter a new 10 digit report code that you would like to save this report as.", "Aave Custom Report " & txtReportID.Text & " AS...")
+
+        strValidChars = "ABCDEFGHIJKLMNOPQRSTUVWXYZ1234567890"
+
+        If SaveAs = "" Then
+            Exit Sub
+        End If
+
+        ' Length is checked before upper-casing, so any code of 1 to 10 characters passes here
+        ' even though the prompt asks for 10.
+        If SaveAs.Length > 10 Then
+            MsgBox("The code " & SaveAs & " is too long")
+            Exit Sub
+        End If
+
+        ' Upper-casing first lets lowercase input pass the check below, which accepts only A-Z and
+        ' 0-9.
+        SaveAs = SaveAs.ToUpper
+
+        For I = 0 To SaveAs.Length - 1 Step 1
+            If strValidChars.Contains(SaveAs.Substring(I, 1)) = False Then
+                MsgBox("The character " & SaveAs.Substring(I, 1) & " is not valid")
+                Exit Sub
+            End If
+        Next
+
+        'Check if the report number is used already
+        Dim SQLCMD As New SqlClient.SqlCommand("SELECT * FROM CUSTOM_REPORTS WHERE REPORTID=@NewID", cnSQL)
+
+        ' The Finally disposes the command even when a duplicate ID or a query error exits early
+        ' from inside the Using.
+        Try
+            SQLCMD.Parameters.AddWithValue("@NewID", SaveAs)
+            Try
+                Using rdr As SqlClient.SqlDataReader = SQLCMD.ExecuteReader
+                    ' Any existing row with this ID stops the copy, so a code is never saved
+                    ' twice.
+                    If rdr.HasRows = True Then
+                        MsgBox("That Report ID has already been used")
+                        Exit Sub
+                    End If
+                End Using
+            Catch ex As Exception
+                MsgBox(ex.Message)
+                Exit Sub
+            End Try
+        Finally
+            SQLCMD.Dispose()
+            SQLCMD = Nothing
+        End Try
+
+        ' One batch copies the options, ranges and views first and the report row last, all from
+        ' the same @OldID.
+        Sql = "INSERT INTO [CUSTOM_REPORT_OPTIONS] " _
+        & "([REPORTID],[OPTION_LABEL],[OPTION_TYPE],[OPTION_PARAMETER],[OPTION_FIELD]) " _
+        & "SELECT @NewID as RPT_ID," _
+        & "[OPTION_LABEL]," _
+        & "[OPTION_TYPE]," _
+        & "[OPTION_PARAMETER]," _
+        & "[OPTION_FIELD] FROM [CUSTOM_REPORT_OPTIONS] " _
+        & "WHERE REPORTID = @OldID;" _
+        & vbCrLf
+
+        'REPORT RANGES
+        Sql = Sql _
+        & "INSERT INTO [CUSTOM_REPORT_RANGES] " _
+        & "([REPORTID],[RANGE_LABEL],[RANGE_TYPE],[LOOKUP_SQL],[RANGE_FIELD],[LEFT_PARAMETER],[RIGHT_PARAMETER]) " _
+        & "SELECT @NewID as RPT_ID ," _
+        & "[RANGE_LABEL]," _
+        & "[RANGE_TYPE]," _
+        & "[LOOKUP_SQL]," _
+        & "[RANGE_FIELD]," _
+        & "[LEFT_PARAMETER]," _
+        & "[RIGHT_PARAMETER] FROM [CUSTOM_REPORT_RANGES] " _
+        & "WHERE REPORTID = @OldID;" _
+        & vbCrLf
+
+        'REPORT_VIEWS
+        Sql = Sql _
+        & "INSERT INTO [CUSTOM_REPORT_VIEWS] " _
+        & "([REPORTID],[VIEW_INSTRUCTIONS],[VIEW_NAME]) " _
+        & "SELECT @NewID as RPT_ID," _
+        & "[VIEW_INSTRUCTIONS]," _
+        & "[VIEW_NAME] FROM [CUSTOM_REPORT_VIEWS] " _
+        & "WHERE REPORTID = @OldID;" _
+        & vbCrLf
+
+        'REPORT ITSELF
+        Sql = Sql _
+        & "INSERT INTO [CUSTOM_REPORTS] " _
+        & "([REPORTID],[Report_Name],[Report_File_Name],[Report_File_Data],[Report_SQL],[MultiPractice],[Output],[Report_File_Size],[Report_File_Modified],[Report_Password]) " _
+        & "SELECT @NewID,@NewName AS Rpt_Name," _
+        & "[Report_File_Name]," _
+        & "[Report_File_Data]," _
+        & "[Report_SQL]," _
+        & "[MultiPractice]," _
+        & "[Output]," _
+        & "[Report_File_Size]," _
+        & "[Report_File_Modified]," _
+        & "[Report_Password] FROM [CUSTOM_REPORTS] " _
+        & "WHERE REPORTID= @OldID;"
+
+        Dim SQLCMD2 As New SqlClient.SqlCommand(Sql, cnSQL)
+        SQLCMD2.Parameters.AddWithValue("@NewID", SaveAs)
+        SQLCMD2.Parameters.AddWithValue("@OldID", txtReportID.Text)
+        ' The copy gets the same file, SQL, output and password, and only the name changes, e.g.
+        ' "Sales" becomes "Copy of Sales".
+        SQLCMD2.Parameters.AddWithValue("@NewName", "Copy of " & txtReportName.Text)
+
+        Try
+            SQLCMD2.ExecuteNonQuery()
+        Catch ex As Exception
+            MsgBox(ex.Message)
+            Exit Sub
+        Finally
+            SQLCMD2.Dispose()
+            SQLCMD2 = Nothing
+        End Try
+
+    End Sub
+    Private Sub cmdExportMulti_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+        frmExportReports.Show()
+    End Sub
+#End Region
+
+    Private Sub cmdViewRowUp_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+        MoveRow(-1, flxViews)
+        cmdSave.Enabled = True
+    End Sub
+    Private Sub cmdViewRowDown_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+        MoveRow(1, flxViews)
+        cmdSave.Enabled = True
+    End Sub
+    Private Sub cmdLock_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+        ' Toggles whether the query text can be edited.
+        If txtSQL.Enabled = True Then
+            txtSQL.Enabled = False
+        Else
+            txtSQL.Enabled = True
+        End If
+
+    End Sub
+    Private Sub cmdOrderUp_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+        MoveRow(-1, flxDisplayOrder)
+        cmdSave.Enabled = True
+    End Sub
+
+    Private Sub cmdOrderDown_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+        MoveRow(1, flxDisplayOrder)
+        cmdSave.Enabled = True
+    End Sub
+    Private Sub cmdTop_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+        If flxDisplayOrder.SelectedCells.Count > 0 Then
+            ' The offset is the distance back to the first row, e.g. current row 4 gives -4.
+            MoveRow(flxDisplayOrder.CurrentCell.RowIndex * -1, flxDisplayOrder)
+            cmdSave.Enabled = True
+        End If
+    End Sub
+
+    Private Sub cmdBottom_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+        If flxDisplayOrder.SelectedCells.Count > 0 Then
+            ' The offset is the distance to the last row, e.g. 10 rows with row 3 current gives 10
+            ' - 3 - 1 = 6.
+            MoveRow(flxDisplayOrder.RowCount - flxDisplayOrder.CurrentCell.RowIndex - 1, flxDisplayOrder)
+            cmdSave.Enabled = True
+        End If
+
+    End Sub
+    Private Sub ckDontClean_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+        cmdSave.Enabled = True
+    End Sub
+    Private Sub cmdCopyQuery_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+
+        ' With an empty query box SetText throws, after Clear has already emptied the clipboard.
+        My.Computer.Clipboard.Clear()
+        My.Computer.Clipboard.SetText(txtSQL.Text)
+    End Sub
+    Private Sub cmdDeleteCrystal_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+        ' OkCancel (1) plus AbortRetryIgnore (2) add up to YesNoCancel (3), which is why the
+        ' answer is compared with Yes; DefaultButton3 makes Cancel the default.
+        If MsgBox("Are you sure you wish to delete the crystal reports rpt file permanently from this report?", MsgBoxStyle.DefaultButton3 + MsgBoxStyle.OkCancel + MsgBoxStyle.AbortRetryIgnore, "Confirm Delete") = MsgBoxResult.Yes Then
+            ' Clears only the attached layout columns; the report's SQL, options, ranges and views
+            ' are kept.
+            Using cmddelete As New SqlClient.SqlCommand("UPDATE [CUSTOM_REPORTS] SET [Report_File_Name]= '', [Report_File_Data] = NULL, [Report_File_Size] = 0, [Report_File_Modified] = NULL WHERE REPORTID = @QCODE", cnSQL)
+
+                cmddelete.Parameters.AddWithValue("@QCODE", txtReportID.Text)
+                Try
+                    cmddelete.ExecuteNonQuery()
+                Catch ex As Exception
+                    MsgBox(ex.ToString, MsgBoxStyle.Exclamation, "Error Deleting Crystal Report")
+                    Exit Sub
+                End Try
+            End Using
+
+            ' The labels are cleared only when the update succeeds, because the Catch exits before
+            ' this point.
+            txtReportFileName.Text = ""
+            lblModDate.Text = ""
+            lblFileSize.Text = ""
+        End If
+
+    End Sub
+End Class
