@@ -79,10 +79,10 @@ Partial Public Class frmReportsPro
 
     End Function
 
-    Private Sub cmdPrint_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub cmdPrint_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdPrint.Click
         RunReport("Print", "")
     End Sub
-    Private Sub tmrSetReport_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub tmrSetReport_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tmrSetReport.Tick
         tmrSetReport.Enabled = False
 
         If cboReport.Items.Count() > 0 Then
@@ -417,7 +417,7 @@ Partial Public Class frmReportsPro
         End Try
     End Function
 
-    Private Sub cmdExcel_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub cmdExcel_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdExcel.Click
         cdlSaveExcelAs.ShowDialog()
 
         If cdlSaveExcelAs.FileName <> "" Then

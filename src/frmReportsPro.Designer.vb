@@ -1,5 +1,21 @@
+<Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
 Partial Class frmReportsPro
     Inherits System.Windows.Forms.Form
+
+    'Form overrides dispose to clean up the component list.
+    <System.Diagnostics.DebuggerNonUserCode()> _
+    Protected Overrides Sub Dispose(ByVal disposing As Boolean)
+        Try
+            If disposing AndAlso components IsNot Nothing Then
+                components.Dispose()
+            End If
+        Finally
+            MyBase.Dispose(disposing)
+        End Try
+    End Sub
+
+    'Required by the Windows Form Designer
+    Private components As System.ComponentModel.IContainer
 
     'NOTE: The following procedure is required by the Windows Form Designer
     'It can be modified using the Windows Form Designer.  
@@ -613,4 +629,29 @@ Partial Class frmReportsPro
         Me.ResumeLayout(False)
 
     End Sub
+    Friend WithEvents lblReport As System.Windows.Forms.Label
+    Friend WithEvents cmdNoneDatabases As System.Windows.Forms.Button
+    Friend WithEvents cmdAllDatabases As System.Windows.Forms.Button
+    Friend WithEvents cmdCancel As System.Windows.Forms.Button
+    Friend WithEvents pnlMain As System.Windows.Forms.Panel
+    Friend WithEvents cmdCSV As System.Windows.Forms.Button
+    Friend WithEvents ToolStrip1 As System.Windows.Forms.ToolStrip
+    Friend WithEvents cmdOptions As System.Windows.Forms.ToolStripDropDownButton
+    Friend WithEvents mnuChangePassword As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuUsers As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuUserGroups As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripMenuItem2 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents mnuReportAdmin As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripMenuItem1 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents mnuRemoteAssistance As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents cmdSaveAs As System.Windows.Forms.Button
+    Friend WithEvents cmdSaveRanges As System.Windows.Forms.Button
+    Friend WithEvents cmdLoadRanges As System.Windows.Forms.Button
+    Friend WithEvents pnlSetup As System.Windows.Forms.Panel
+    Friend WithEvents lblProgbar As System.Windows.Forms.Label
+    Friend WithEvents lstStatus As System.Windows.Forms.ListBox
+    Friend WithEvents progBar As System.Windows.Forms.ProgressBar
+    Friend WithEvents lblPleaseWait As System.Windows.Forms.Label
+    Friend WithEvents cdlSave As System.Windows.Forms.SaveFileDialog
+    Friend WithEvents cdlSaveCSVAs As System.Windows.Forms.SaveFileDialog
 End Class

@@ -50,7 +50,7 @@ Partial Public Class frmReportsPro
     Friend WithEvents cal As System.Windows.Forms.MonthCalendar
     Friend WithEvents cmdExcel As System.Windows.Forms.Button
    
-    Private Sub cboReport_SelectedIndexChanged(sender As System.Object, e As System.EventArgs)
+    Private Sub cboReport_SelectedIndexChanged(sender As System.Object, e As System.EventArgs) Handles cboReport.SelectedIndexChanged
         Dim mask1 As DataGridViewAdvancedBorderStyle = New DataGridViewAdvancedBorderStyle()
         Dim mask2 As DataGridViewAdvancedBorderStyle = New DataGridViewAdvancedBorderStyle()
         Dim drwNew As DataGridViewRow
@@ -353,21 +353,21 @@ Partial Public Class frmReportsPro
     End Sub
 
     
-    Private Sub cmdNoneDatabases_Click(sender As System.Object, e As System.EventArgs)
+    Private Sub cmdNoneDatabases_Click(sender As System.Object, e As System.EventArgs) Handles cmdNoneDatabases.Click
         Dim ictr As Integer
         For ictr = 0 To lstPractices.Items.Count - 1
             lstPractices.SetItemChecked(ictr, False)
         Next
     End Sub
 
-    Private Sub cmdAllDatabases_Click(sender As System.Object, e As System.EventArgs)
+    Private Sub cmdAllDatabases_Click(sender As System.Object, e As System.EventArgs) Handles cmdAllDatabases.Click
         Dim ictr As Integer
         For ictr = 0 To lstPractices.Items.Count - 1
             lstPractices.SetItemChecked(ictr, True)
         Next
     End Sub
 
-    Private Sub flxRanges_CellContentClick(sender As System.Object, e As System.Windows.Forms.DataGridViewCellEventArgs)
+    Private Sub flxRanges_CellContentClick(sender As System.Object, e As System.Windows.Forms.DataGridViewCellEventArgs) Handles flxRanges.CellContentClick
         Select Case e.ColumnIndex
             Case colLookup1.Index
                 If flxRanges.Rows(e.RowIndex).Cells(e.ColumnIndex).Tag = 2 Then
@@ -383,7 +383,7 @@ Partial Public Class frmReportsPro
 
     End Sub
 
-    Private Sub cal_DateSelected(sender As Object, e As System.Windows.Forms.DateRangeEventArgs)
+    Private Sub cal_DateSelected(sender As Object, e As System.Windows.Forms.DateRangeEventArgs) Handles cal.DateSelected
         ' The MM/dd/yyyy format pads the month and day to two digits, so the ten characters fill
         ' the 00/00/0000 mask.
         txtDate.Text = Format$(cal.SelectionStart, "MM/dd/yyyy").ToString
@@ -391,17 +391,17 @@ Partial Public Class frmReportsPro
         txtDate.SelectAll()
     End Sub
 
-    Private Sub cal_LostFocus(sender As Object, e As EventArgs)
+    Private Sub cal_LostFocus(sender As Object, e As EventArgs) Handles cal.LostFocus
         ' The calendar is hidden by moving it off screen rather than by changing its visibility.
         pnlCalendar.Left = -1333
     End Sub
 
-    Private Sub flxRanges_GotFocus(sender As Object, e As EventArgs)
+    Private Sub flxRanges_GotFocus(sender As Object, e As EventArgs) Handles flxRanges.GotFocus
         
         pnlCalendar.Left = -1333
     End Sub
 
-    Private Sub flxRanges_KeyPress(sender As Object, e As KeyPressEventArgs)
+    Private Sub flxRanges_KeyPress(sender As Object, e As KeyPressEventArgs) Handles flxRanges.KeyPress
         Dim strKeys As String
         strKeys = vbTab
         ' Only Tab is handled. It moves to column 1 of the next row and wraps from the last row
@@ -504,7 +504,7 @@ Partial Public Class frmReportsPro
     End Function
 
     
-    Private Sub cboPractice_SelectedIndexChanged(sender As System.Object, e As System.EventArgs)
+    Private Sub cboPractice_SelectedIndexChanged(sender As System.Object, e As System.EventArgs) Handles cboPractice.SelectedIndexChanged
         If lstPractices.CheckedItems.Count > 0 Or cboPractice.SelectedIndex > -1 Then
             If cboReport.SelectedIndex > -1 Then
                 ' This check covers only a null report file, not its length.
@@ -526,7 +526,7 @@ Partial Public Class frmReportsPro
     End Sub
 
     
-    Private Sub lstPractices_ItemCheck(sender As Object, e As System.Windows.Forms.ItemCheckEventArgs)
+    Private Sub lstPractices_ItemCheck(sender As Object, e As System.Windows.Forms.ItemCheckEventArgs) Handles lstPractices.ItemCheck
         If lstPractices.CheckedItems.Count > 0 Or cboPractice.SelectedIndex > -1 Then
             cmdPreview.Enabled = True
             cmdPrint.Enabled = True
@@ -537,8 +537,108 @@ Partial Public Class frmReportsPro
     End Sub
 
     
-    Private Sub cmdPreview_Click(sender As System.Object, e As System.EventArgs)
+    Private Sub cmdPreview_Click(sender As System.Object, e As System.EventArgs) Handles cmdPreview.Click
         RunReport("Preview", "")
+    End Sub
+
+    ''' <summary>
+    ''' Opens the connection named in the program's settings, creates the program's database on
+    ''' first use, then lists the practices and the reports.
+    ''' </summary>
+    Private Sub frmReportsPro_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+        Dim listPractices As New List(Of String)
+        Dim blnFound As Boolean = False
+        gloSharedDataFolder = Configuration.ConfigurationManager.AppSettings("SharedDataFolder")
+        If gloSharedDataFolder = "" Then gloSharedDataFolder = IO.Path.GetTempPath()
+        If Not gloSharedDataFolder.EndsWith(IO.Path.DirectorySeparatorChar) Then gloSharedDataFolder &= IO.Path.DirectorySeparatorChar
+        Try
+            cnSQL = New SqlConnection(Configuration.ConfigurationManager.ConnectionStrings("ReportsPro").ConnectionString)
+            cnSQL.Open()
+            Using cmd As New SqlCommand("SELECT name FROM sys.databases ORDER BY name", cnSQL)
+                Using dr As SqlDataReader = cmd.ExecuteReader
+                    Do While dr.Read
+                        Select Case dr.Item("name").ToString
+                            Case gloReportsProDBName
+                                blnFound = True
+                            Case "master", "tempdb", "model", "msdb", "Lytec SharedData"
+                            Case Else
+                                listPractices.Add(dr.Item("name").ToString)
+                        End Select
+                    Loop
+                End Using
+            End Using
+            If Not blnFound Then CreateReportsProDatabase()
+            cnSQL.ChangeDatabase(gloReportsProDBName)
+        Catch ex As Exception
+            MsgBox(ex.Message)
+            Exit Sub
+        End Try
+        ' The database name is also the name shown, and the three lists share one order.
+        sPracticeDBNames = listPractices.ToArray
+        cboPractice.Items.AddRange(sPracticeDBNames)
+        lstPractices.Items.AddRange(sPracticeDBNames)
+        LoadReports()
+    End Sub
+
+    ''' <summary>
+    ''' Runs the schema script shipped beside the program, one GO batch at a time, on the setup
+    ''' panel. The first line of each batch is the step shown.
+    ''' </summary>
+    Private Sub CreateReportsProDatabase()
+        Dim sBatches() As String = System.Text.RegularExpressions.Regex.Split(IO.File.ReadAllText(IO.Path.Combine(Application.StartupPath, "ReportsProSchema.sql")).Trim, "^GO\s*$", System.Text.RegularExpressions.RegexOptions.Multiline)
+        pnlSetup.Left = pnlMain.Left
+        progBar.Maximum = sBatches.Length
+        For Each sBatch As String In sBatches
+            lstStatus.Items.Add(sBatch.Trim.Split(ControlChars.Lf)(0).Trim(" "c, "-"c, ControlChars.Cr))
+            pnlSetup.Refresh()
+            Using cmd As New SqlCommand(sBatch, cnSQL)
+                cmd.ExecuteNonQuery()
+            End Using
+            progBar.Value += 1
+        Next
+        pnlSetup.Left = -1333
+    End Sub
+
+    ''' <summary>
+    ''' Lists the reports in display order; tmrSetReport then chooses the first.
+    ''' </summary>
+    Public Sub LoadReports()
+        tblReports = New DataTable
+        Using cmd As New SqlCommand("SELECT * FROM CUSTOM_REPORTS ORDER BY DISPLAY_ORDER", cnSQL)
+            Try
+                Using dr As SqlDataReader = cmd.ExecuteReader
+                    tblReports.Load(dr)
+                End Using
+            Catch ex As Exception
+                MsgBox(ex.Message)
+            End Try
+        End Using
+        cboReport.Items.Clear()
+        For Each row As DataRow In tblReports.Rows
+            cboReport.Items.Add(row.Item("Report_Name").ToString)
+        Next
+        tmrSetReport.Enabled = True
+    End Sub
+
+    Private Sub cmdCSV_Click(sender As Object, e As EventArgs) Handles cmdCSV.Click
+        cdlSaveCSVAs.ShowDialog()
+        If cdlSaveCSVAs.FileName <> "" Then
+            RunReport("CSV", cdlSaveCSVAs.FileName)
+        End If
+    End Sub
+
+    Private Sub cmdCancel_Click(sender As Object, e As EventArgs) Handles cmdCancel.Click
+        Me.Close()
+    End Sub
+
+    ''' <summary>
+    ''' Opens the administration window on the chosen report, then lists the reports again.
+    ''' </summary>
+    Private Sub mnuReportAdmin_Click(sender As Object, e As EventArgs) Handles mnuReportAdmin.Click
+        gloFormLoadModifier = ""
+        If cboReport.SelectedIndex > -1 Then gloFormLoadModifier = tblReports.Rows(cboReport.SelectedIndex).Item("REPORTID").ToString
+        frmReportsProAdmin.ShowDialog()
+        LoadReports()
     End Sub
 
 End Class

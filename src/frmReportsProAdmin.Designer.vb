@@ -1,5 +1,21 @@
+<Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
 Partial Class frmReportsProAdmin
     Inherits System.Windows.Forms.Form
+
+    'Form overrides dispose to clean up the component list.
+    <System.Diagnostics.DebuggerNonUserCode()> _
+    Protected Overrides Sub Dispose(ByVal disposing As Boolean)
+        Try
+            If disposing AndAlso components IsNot Nothing Then
+                components.Dispose()
+            End If
+        Finally
+            MyBase.Dispose(disposing)
+        End Try
+    End Sub
+
+    'Required by the Windows Form Designer
+    Private components As System.ComponentModel.IContainer
 
     'NOTE: The following procedure is required by the Windows Form Designer
     'It can be modified using the Windows Form Designer.  
@@ -935,4 +951,85 @@ Partial Class frmReportsProAdmin
         Me.PerformLayout()
 
     End Sub
+    Friend WithEvents tmrGo As System.Windows.Forms.Timer
+    Friend WithEvents cmdClose As System.Windows.Forms.Button
+    Friend WithEvents lblID As System.Windows.Forms.Label
+    Friend WithEvents Label2 As System.Windows.Forms.Label
+    Friend WithEvents Label1 As System.Windows.Forms.Label
+    Friend WithEvents cmdLookup As System.Windows.Forms.Button
+    Friend WithEvents cmdDelete As System.Windows.Forms.Button
+    Friend WithEvents cmdNew As System.Windows.Forms.Button
+    Friend WithEvents cmdLast As System.Windows.Forms.Button
+    Friend WithEvents cmdNext As System.Windows.Forms.Button
+    Friend WithEvents cmdPrev As System.Windows.Forms.Button
+    Friend WithEvents cmdFirst As System.Windows.Forms.Button
+    Friend WithEvents tabsReport As System.Windows.Forms.TabControl
+    Friend WithEvents tabDataSource As System.Windows.Forms.TabPage
+    Friend WithEvents gbSQLQuery As System.Windows.Forms.GroupBox
+    Friend WithEvents tbrLockSQL As System.Windows.Forms.ToolStrip
+    Friend WithEvents cmdLock As System.Windows.Forms.ToolStripButton
+    Friend WithEvents cmdCopyQuery As System.Windows.Forms.ToolStripButton
+    Friend WithEvents cboPractice As System.Windows.Forms.ComboBox
+    Friend WithEvents lblExamplePractice As System.Windows.Forms.Label
+    Friend WithEvents lblNumberOfTables As System.Windows.Forms.Label
+    Friend WithEvents cboTablesReferenced As System.Windows.Forms.ComboBox
+    Friend WithEvents Label9 As System.Windows.Forms.Label
+    Friend WithEvents cmdTestSQL As System.Windows.Forms.Button
+    Friend WithEvents GroupBox1 As System.Windows.Forms.GroupBox
+    Friend WithEvents optMultipractice As System.Windows.Forms.RadioButton
+    Friend WithEvents optOnePractice As System.Windows.Forms.RadioButton
+    Friend WithEvents tabViews As System.Windows.Forms.TabPage
+    Friend WithEvents gbViewsRequired As System.Windows.Forms.GroupBox
+    Friend WithEvents colViewUID As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents colViewName As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents colViewInstructions As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents tbrViews As System.Windows.Forms.ToolStrip
+    Friend WithEvents cmdAddView As System.Windows.Forms.ToolStripButton
+    Friend WithEvents cmdEditView As System.Windows.Forms.ToolStripButton
+    Friend WithEvents cmdDeleteView As System.Windows.Forms.ToolStripButton
+    Friend WithEvents cmdViewRowUp As System.Windows.Forms.ToolStripButton
+    Friend WithEvents cmdViewRowDown As System.Windows.Forms.ToolStripButton
+    Friend WithEvents lblViewsAre As System.Windows.Forms.Label
+    Friend WithEvents tabRanges As System.Windows.Forms.TabPage
+    Friend WithEvents flxRanges As System.Windows.Forms.DataGridView
+    Friend WithEvents tbrRanges As System.Windows.Forms.ToolStrip
+    Friend WithEvents cmdInsertRow As System.Windows.Forms.ToolStripButton
+    Friend WithEvents cmdEditRange As System.Windows.Forms.ToolStripButton
+    Friend WithEvents cmdRemoveRow As System.Windows.Forms.ToolStripButton
+    Friend WithEvents cmdRowDown As System.Windows.Forms.ToolStripButton
+    Friend WithEvents cmdRowUp As System.Windows.Forms.ToolStripButton
+    Friend WithEvents tabOutput As System.Windows.Forms.TabPage
+    Friend WithEvents Label8 As System.Windows.Forms.Label
+    Friend WithEvents GroupBox2 As System.Windows.Forms.GroupBox
+    Friend WithEvents cmdDeleteCrystal As System.Windows.Forms.Button
+    Friend WithEvents cmdCreateXSD As System.Windows.Forms.Button
+    Friend WithEvents Label7 As System.Windows.Forms.Label
+    Friend WithEvents Label4 As System.Windows.Forms.Label
+    Friend WithEvents cmdImportReportFile As System.Windows.Forms.Button
+    Friend WithEvents Label6 As System.Windows.Forms.Label
+    Friend WithEvents cmdExportReport As System.Windows.Forms.Button
+    Friend WithEvents tabDisplayOrder As System.Windows.Forms.TabPage
+    Friend WithEvents colOrderReportID As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents colOrderDescription As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents colOrderOrder As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents tbrDisplayOrder As System.Windows.Forms.ToolStrip
+    Friend WithEvents cmdBottom As System.Windows.Forms.ToolStripButton
+    Friend WithEvents cmdOrderDown As System.Windows.Forms.ToolStripButton
+    Friend WithEvents cmdOrderUp As System.Windows.Forms.ToolStripButton
+    Friend WithEvents cmdTop As System.Windows.Forms.ToolStripButton
+    Friend WithEvents tabAdvanced As System.Windows.Forms.TabPage
+    Friend WithEvents ckDontClean As System.Windows.Forms.CheckBox
+    Friend WithEvents cdlOpen As System.Windows.Forms.OpenFileDialog
+    Friend WithEvents cdlSave As System.Windows.Forms.SaveFileDialog
+    Friend WithEvents cmdExport As System.Windows.Forms.Button
+    Friend WithEvents cmdImport As System.Windows.Forms.Button
+    Friend WithEvents tmrColorText As System.Windows.Forms.Timer
+    Friend WithEvents cmdSaveAs As System.Windows.Forms.Button
+    Friend WithEvents colRangeUID As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents colRangeLabel As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents colRangeType As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents colRangeLookupSQL As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents colRangeField As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents colLeftParameter As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents colRightParameter As System.Windows.Forms.DataGridViewTextBoxColumn
 End Class

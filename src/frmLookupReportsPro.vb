@@ -1,0 +1,15 @@
+''' <summary>
+''' Lists the rows of gloLookupSQL; the pick's first column goes back in gloLookupResult, and
+''' Cancel leaves it empty.
+''' </summary>
+Public Class frmLookupReportsPro
+    Private Sub frmLookupReportsPro_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+        gloLookupResult = ""
+        flxLookup.DataSource = LoadLookupTable(gloLookupSQL)
+    End Sub
+
+    Private Sub cmdOK_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdOK.Click, flxLookup.CellDoubleClick
+        If flxLookup.CurrentRow IsNot Nothing Then gloLookupResult = flxLookup.CurrentRow.Cells(0).Value.ToString
+        Me.DialogResult = Windows.Forms.DialogResult.OK
+    End Sub
+End Class
