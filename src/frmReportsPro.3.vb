@@ -28,7 +28,7 @@ Partial Public Class frmReportsPro
             If sArray(i).Trim <> "" Then
                 If sReturnValue = "" Then
                     sReturnValue = sArray(i)
-                    If Not sReturnValue.StartsWith("[") Then
+                    If Not sReturnValue.StartsWith("[") Or sReturnValue.EndsWith("]") Then
                         Exit While
                     End If
                 Else
