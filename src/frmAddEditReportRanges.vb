@@ -398,10 +398,10 @@ Public Class frmAddEditReportRanges
                 End If
             End If
             If UBound(strValues) > 5 Then
-                If IsNumeric(strValues(6)) Then txtLeftVariable.Text = strValues(6)
+                txtLeftVariable.Text = strValues(6)
             End If
             If UBound(strValues) > 6 Then
-                If IsNumeric(strValues(7)) Then txtRightVariable.Text = strValues(7)
+                txtRightVariable.Text = strValues(7)
             End If
             If txtLeftVariable.Text <> "" Or txtRightVariable.Text <> "" Then
                 optVariables.Checked = True

@@ -13,7 +13,7 @@ Partial Public Class frmReportsProAdmin
 
 #Region "File Handling"
 
-    Private Sub cmdSaveAs_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub cmdSaveAs_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdSaveAs.Click
         Dim I As Integer
         Dim SaveAs As String
         Dim Sql As String = ""
@@ -141,20 +141,20 @@ Partial Public Class frmReportsProAdmin
         End Try
 
     End Sub
-    Private Sub cmdExportMulti_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub cmdExportMulti_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdExport.Click
         frmExportReports.Show()
     End Sub
 #End Region
 
-    Private Sub cmdViewRowUp_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub cmdViewRowUp_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdViewRowUp.Click
         MoveRow(-1, flxViews)
         cmdSave.Enabled = True
     End Sub
-    Private Sub cmdViewRowDown_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub cmdViewRowDown_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdViewRowDown.Click
         MoveRow(1, flxViews)
         cmdSave.Enabled = True
     End Sub
-    Private Sub cmdLock_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub cmdLock_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdLock.Click
         ' Toggles whether the query text can be edited.
         If txtSQL.Enabled = True Then
             txtSQL.Enabled = False
@@ -163,16 +163,16 @@ Partial Public Class frmReportsProAdmin
         End If
 
     End Sub
-    Private Sub cmdOrderUp_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub cmdOrderUp_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdOrderUp.Click
         MoveRow(-1, flxDisplayOrder)
         cmdSave.Enabled = True
     End Sub
 
-    Private Sub cmdOrderDown_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub cmdOrderDown_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdOrderDown.Click
         MoveRow(1, flxDisplayOrder)
         cmdSave.Enabled = True
     End Sub
-    Private Sub cmdTop_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub cmdTop_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdTop.Click
         If flxDisplayOrder.SelectedCells.Count > 0 Then
             ' The offset is the distance back to the first row, e.g. current row 4 gives -4.
             MoveRow(flxDisplayOrder.CurrentCell.RowIndex * -1, flxDisplayOrder)
@@ -180,7 +180,7 @@ Partial Public Class frmReportsProAdmin
         End If
     End Sub
 
-    Private Sub cmdBottom_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub cmdBottom_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdBottom.Click
         If flxDisplayOrder.SelectedCells.Count > 0 Then
             ' The offset is the distance to the last row, e.g. 10 rows with row 3 current gives 10
             ' - 3 - 1 = 6.
@@ -189,16 +189,16 @@ Partial Public Class frmReportsProAdmin
         End If
 
     End Sub
-    Private Sub ckDontClean_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub ckDontClean_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ckDontClean.CheckedChanged
         cmdSave.Enabled = True
     End Sub
-    Private Sub cmdCopyQuery_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub cmdCopyQuery_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdCopyQuery.Click
 
         ' With an empty query box SetText throws, after Clear has already emptied the clipboard.
         My.Computer.Clipboard.Clear()
         My.Computer.Clipboard.SetText(txtSQL.Text)
     End Sub
-    Private Sub cmdDeleteCrystal_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub cmdDeleteCrystal_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdDeleteCrystal.Click
         ' OkCancel (1) plus AbortRetryIgnore (2) add up to YesNoCancel (3), which is why the
         ' answer is compared with Yes; DefaultButton3 makes Cancel the default.
         If MsgBox("Are you sure you wish to delete the crystal reports rpt file permanently from this report?", MsgBoxStyle.DefaultButton3 + MsgBoxStyle.OkCancel + MsgBoxStyle.AbortRetryIgnore, "Confirm Delete") = MsgBoxResult.Yes Then
@@ -222,5 +222,112 @@ Partial Public Class frmReportsProAdmin
             lblFileSize.Text = ""
         End If
 
+    End Sub
+
+    ''' <summary>
+    ''' Opens on the report whose REPORTID is in gloFormLoadModifier.
+    ''' </summary>
+    Private Sub frmReportsProAdmin_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+        ' The window is opened again on its one instance, which runs Load again.
+        cboPractice.Items.Clear()
+        cboTablesReferenced.Items.Clear()
+        ' frmAddEditReportRanges reads the columns of the chosen example practice, so one is chosen.
+        cboPractice.Items.AddRange(frmReportsPro.cboPractice.Items.Cast(Of Object).ToArray)
+        If cboPractice.Items.Count > 0 Then cboPractice.SelectedIndex = 0
+        Using cmd As New SqlClient.SqlCommand("SELECT * FROM CUSTOM_REPORTS WHERE REPORTID=@REPORTID", cnSQL)
+            cmd.Parameters.AddWithValue("@REPORTID", gloFormLoadModifier)
+            Try
+                Using dr As SqlClient.SqlDataReader = cmd.ExecuteReader
+                    If dr.Read Then
+                        txtReportID.Text = dr("REPORTID").ToString
+                        txtReportName.Text = dr("Report_Name").ToString
+                        txtSQL.Text = dr("Report_SQL").ToString
+                        If dr("MultiPractice").ToString = "1" Then optMultipractice.Checked = True Else optOnePractice.Checked = True
+                        ckDontClean.Checked = (dr("DONTCLEAN").ToString = "1")
+                        txtReportFileName.Text = dr("Report_File_Name").ToString
+                        lblFileSize.Text = dr("Report_File_Size").ToString
+                        lblModDate.Text = dr("Report_File_Modified").ToString
+                    End If
+                End Using
+            Catch ex As Exception
+                MsgBox(ex.Message)
+            End Try
+        End Using
+        ' The tables read after FROM or JOIN, upper case in brackets, as frmAddEditReportRanges
+        ' matches them: "[@PracticeDBName].dbo.[Charges]" gives "[CHARGES]".
+        For Each m As System.Text.RegularExpressions.Match In System.Text.RegularExpressions.Regex.Matches(txtSQL.Text.ToUpper, "\b(?:FROM|JOIN)\s+(?:(?:\[[^\]]*\]|[\w@]+)\.)*(\[[^\]]*\]|[\w@]+)")
+            Dim sTable As String = "[" & m.Groups(1).Value.Trim("["c, "]"c) & "]"
+            If Not cboTablesReferenced.Items.Contains(sTable) Then cboTablesReferenced.Items.Add(sTable)
+        Next
+        lblNumberOfTables.Text = cboTablesReferenced.Items.Count.ToString
+        FillGrid(flxViews, "SELECT UID, VIEW_NAME, VIEW_INSTRUCTIONS FROM CUSTOM_REPORT_VIEWS WHERE REPORTID=@REPORTID ORDER BY VIEW_ORDER")
+        LoadRanges()
+        FillGrid(flxDisplayOrder, "SELECT REPORTID, Report_Name, DISPLAY_ORDER FROM CUSTOM_REPORTS ORDER BY DISPLAY_ORDER")
+    End Sub
+
+    Private Sub LoadRanges()
+        FillGrid(flxRanges, "SELECT UID, RANGE_LABEL, RANGE_TYPE, LOOKUP_SQL, RANGE_FIELD, LEFT_PARAMETER, RIGHT_PARAMETER FROM CUSTOM_REPORT_RANGES WHERE REPORTID=@REPORTID ORDER BY RANGE_ORDER")
+    End Sub
+
+    ''' <summary>
+    ''' Fills the grid's columns, in order, with unbound rows of the query, whose @REPORTID is this
+    ''' report's.
+    ''' </summary>
+    Private Sub FillGrid(ByVal flx As DataGridView, ByVal sSQL As String)
+        flx.Rows.Clear()
+        Using cmd As New SqlClient.SqlCommand(sSQL, cnSQL)
+            cmd.Parameters.AddWithValue("@REPORTID", txtReportID.Text)
+            Try
+                Using dr As SqlClient.SqlDataReader = cmd.ExecuteReader
+                    Do While dr.Read
+                        Dim values(dr.FieldCount - 1) As Object
+                        dr.GetValues(values)
+                        flx.Rows.Add(values)
+                    Loop
+                End Using
+            Catch ex As Exception
+                MsgBox(ex.Message)
+            End Try
+        End Using
+    End Sub
+
+    Private Sub cmdSave_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdSave.Click
+        Using cmd As New SqlClient.SqlCommand("UPDATE [CUSTOM_REPORTS] SET [Report_Name]=@Name, [Report_SQL]=@SQL, [MultiPractice]=@Multi, [DONTCLEAN]=@DontClean WHERE REPORTID=@REPORTID", cnSQL)
+            cmd.Parameters.AddWithValue("@Name", txtReportName.Text)
+            cmd.Parameters.AddWithValue("@SQL", txtSQL.Text)
+            cmd.Parameters.AddWithValue("@Multi", If(optMultipractice.Checked, 1, 0))
+            cmd.Parameters.AddWithValue("@DontClean", If(ckDontClean.Checked, 1, 0))
+            cmd.Parameters.AddWithValue("@REPORTID", txtReportID.Text)
+            Try
+                cmd.ExecuteNonQuery()
+                SaveOrder(flxViews, "UPDATE [CUSTOM_REPORT_VIEWS] SET [VIEW_ORDER]=@Order WHERE UID=@Key")
+                SaveOrder(flxDisplayOrder, "UPDATE [CUSTOM_REPORTS] SET [DISPLAY_ORDER]=@Order WHERE REPORTID=@Key")
+            Catch ex As Exception
+                MsgBox(ex.Message)
+            End Try
+        End Using
+    End Sub
+
+    ''' <summary>
+    ''' Numbers the grid's rows from 1 in the order shown, keyed by the first column.
+    ''' </summary>
+    Private Sub SaveOrder(ByVal flx As DataGridView, ByVal sSQL As String)
+        For I As Integer = 0 To flx.RowCount - 1
+            Using cmd As New SqlClient.SqlCommand(sSQL, cnSQL)
+                cmd.Parameters.AddWithValue("@Order", I + 1)
+                cmd.Parameters.AddWithValue("@Key", flx.Rows(I).Cells(0).Value)
+                cmd.ExecuteNonQuery()
+            End Using
+        Next
+    End Sub
+
+    Private Sub cmdInsertRow_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdInsertRow.Click, cmdEditRange.Click
+        gloFormLoadModifier = ""
+        If sender Is cmdEditRange Then gloFormLoadModifier = flxRanges.CurrentRow.Cells(colRangeUID.Index).Value.ToString
+        If frmAddEditReportRanges.ShowDialog() = Windows.Forms.DialogResult.OK Then LoadRanges()
+    End Sub
+
+    Private Sub cmdClose_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdClose.Click
+        Me.Close()
     End Sub
 End Class

@@ -42,9 +42,6 @@ Namespace ExcelLibrary.SpreadSheet
                 Return found
             End Get
             Set(ByVal value As Cell)
-                ' An .xls sheet holds at most 65536 rows and 256 columns.
-                If row < 0 OrElse row > 65535 Then Throw New ArgumentOutOfRangeException(NameOf(row), "An .xls worksheet holds at most 65536 rows.")
-                If column < 0 OrElse column > 255 Then Throw New ArgumentOutOfRangeException(NameOf(column), "An .xls worksheet holds at most 256 columns.")
                 Items(Key(row, column)) = value
             End Set
         End Property

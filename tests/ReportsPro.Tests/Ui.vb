@@ -25,7 +25,10 @@ Namespace Tests
                         Messages.Add(Field(frm, "msgbox_text").ToString)
                         frm.DialogResult = CType([Enum].Parse(GetType(DialogResult), sAnswer), DialogResult)
                     Case "DialogForm"
-                        CType(Field(frm, "owner"), FileDialog).FileName = sAnswer
+                        ' Mono's FileDialog turns a close by anything but its own button into Cancel.
+                        Dim dlg As FileDialog = CType(Field(frm, "owner"), FileDialog)
+                        GetType(FileDialog).GetField("disable_form_closed_event", BindingFlags.NonPublic Or BindingFlags.Instance).SetValue(dlg, True)
+                        dlg.FileName = sAnswer
                         frm.DialogResult = DialogResult.OK
                     Case "Form"
                         ' Microsoft.VisualBasic's InputBox.
@@ -35,7 +38,7 @@ Namespace Tests
                         ' Picks the row whose first value is the answer.
                         Dim flx As DataGridView = frm.Controls.OfType(Of DataGridView).First
                         flx.CurrentCell = flx.Rows.Cast(Of DataGridViewRow).First(Function(r) r.Cells(0).Value.ToString = sAnswer).Cells(0)
-                        Invoke(frm, "cmdOK_Click", frm, EventArgs.Empty)
+                        CType(frm.AcceptButton, Button).PerformClick()
                     Case Else
                         Continue For
                 End Select
