@@ -5,7 +5,7 @@
 Public Class frmLookupReportsPro
     Private Sub frmLookupReportsPro_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         gloLookupResult = ""
-        flxLookup.DataSource = LoadLookupTable(LookupSQL())
+        flxLookup.DataSource = LoadTable(LookupSQL())
     End Sub
 
     Protected Overridable Function LookupSQL() As String

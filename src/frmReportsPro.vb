@@ -603,16 +603,7 @@ Partial Public Class frmReportsPro
     ''' Lists the reports in display order; tmrSetReport then chooses the first.
     ''' </summary>
     Public Sub LoadReports()
-        tblReports = New DataTable
-        Using cmd As New SqlCommand("SELECT * FROM CUSTOM_REPORTS ORDER BY DISPLAY_ORDER", cnSQL)
-            Try
-                Using dr As SqlDataReader = cmd.ExecuteReader
-                    tblReports.Load(dr)
-                End Using
-            Catch ex As Exception
-                MsgBox(ex.Message)
-            End Try
-        End Using
+        tblReports = LoadTable("SELECT * FROM CUSTOM_REPORTS ORDER BY DISPLAY_ORDER")
         cboReport.Items.Clear()
         For Each row As DataRow In tblReports.Rows
             cboReport.Items.Add(row.Item("Report_Name").ToString)

@@ -114,9 +114,9 @@ Module modGlobals
     End Function
 
     ''' <summary>
-    ''' Runs a lookup's query on cnSQL into a table for frmLookupReportsPro and frmLookup.
+    ''' Runs a query on cnSQL into a table; an error shows its message and leaves it empty.
     ''' </summary>
-    Public Function LoadLookupTable(ByVal sSQL As String) As DataTable
+    Public Function LoadTable(ByVal sSQL As String) As DataTable
         Dim tbl As New DataTable
         Using cmd As New SqlCommand(sSQL, cnSQL)
             Try
