@@ -174,20 +174,19 @@ Public Class frmAddEditReportRanges
         End If
 
         If optField.Checked Then
-            ' The list entries carry brackets, so the typed text must match "[NAME]" exactly.
-            ' Typing is forced to upper case.
+            ' The list entries carry brackets, so a bare name gets them before it is matched
+            ' against "[NAME]". Typing is forced to upper case.
+            If Not txtRangeField.Text.EndsWith("]") Then
+                txtRangeField.Text = txtRangeField.Text & "]"
+            End If
+
+
+            If Not txtRangeField.Text.StartsWith("[") Then
+                txtRangeField.Text = "[" & txtRangeField.Text
+            End If
             If Not acsFields.Contains(txtRangeField.Text) Then
                 MsgBox("The field name you selected does not exist in the table you selected.")
                 Return
-            Else
-                If Not txtRangeField.Text.EndsWith("]") Then
-                    txtRangeField.Text = txtRangeField.Text & "]"
-                End If
-
-
-                If Not txtRangeField.Text.StartsWith("[") Then
-                    txtRangeField.Text = "[" & txtRangeField.Text
-                End If
             End If
 
         End If

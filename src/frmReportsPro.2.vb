@@ -182,12 +182,17 @@ Partial Public Class frmReportsPro
                         If dt.Tag.ToString <> "" Then
                             'Produce a start and end range. 
                             dtr = tabRanges.Controls(ctl.Name.Substring(0, 4) & "R" & ctl.Name.Substring(5))
-                            ' txtD and txVD are date ranges; txtT and txVT are numeric ranges.
-                            ' Invalid or blank input becomes "", leaving that end open.
+                            ' txtD and txVD are date ranges, txtT are text ranges (quoted by
+                            ' BuildWhereClause) and txVT are numeric ranges (put in the SQL as they
+                            ' are). An invalid or blank date or number becomes "", leaving that end
+                            ' open.
                             If ctl.Name.StartsWith("txtD") Or ctl.Name.StartsWith("txVD") Then
                                 ' IsDate checks if it's valid and also if text is blank.
                                 If IsDate(dtr.Text) Then strDateEnd = dtr.Text Else strDateEnd = ""
                                 If IsDate(ctl.Text) Then strDateStart = ctl.Text Else strDateStart = ""
+                            ElseIf ctl.Name.StartsWith("txtT") Then
+                                strDateStart = ctl.Text.Trim
+                                strDateEnd = dtr.Text.Trim
                             Else
                                 strDateStart = NumericOrBlank(ctl.Text)
                                 strDateEnd = NumericOrBlank(dtr.Text)

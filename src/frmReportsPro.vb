@@ -527,7 +527,8 @@ Partial Public Class frmReportsPro
 
     
     Private Sub lstPractices_ItemCheck(sender As Object, e As System.Windows.Forms.ItemCheckEventArgs) Handles lstPractices.ItemCheck
-        If lstPractices.CheckedItems.Count > 0 Or cboPractice.SelectedIndex > -1 Then
+        ' CheckedItems does not hold this change yet, so it is counted from the event.
+        If lstPractices.CheckedItems.Count + If(e.NewValue = CheckState.Checked, 1, 0) - If(e.CurrentValue = CheckState.Checked, 1, 0) > 0 Or cboPractice.SelectedIndex > -1 Then
             cmdPreview.Enabled = True
             cmdPrint.Enabled = True
         Else
@@ -573,6 +574,23 @@ Partial Public Class frmReportsPro
             MsgBox(ex.Message)
             Exit Sub
         End Try
+        ' The stored licence (the last SETTINGS row, as frmSettings reads it) must pass the
+        ' activation check; otherwise the licensing dialog must close with OK, or the program ends.
+        Dim sSerial As String = "", sKey As String = ""
+        For Each row As DataRow In LoadTable("SELECT * FROM SETTINGS").Rows
+            sSerial = row.Item("SERIAL").ToString
+            sKey = row.Item("ACTIVATION_KEY").ToString
+        Next
+        GetRegisteredNameAndVersion()
+        If Not CheckAK(gloRegisteredName, sSerial, sKey, "") Then
+            Dim result As DialogResult = frmSettings.ShowDialog()
+            ' A dialog is only hidden when it closes, so it is disposed once it has answered.
+            frmSettings.Dispose()
+            If result <> DialogResult.OK Then
+                Me.Close()
+                Exit Sub
+            End If
+        End If
         ' The database name is also the name shown, and the three lists share one order.
         sPracticeDBNames = listPractices.ToArray
         cboPractice.Items.AddRange(sPracticeDBNames)

@@ -142,6 +142,8 @@ Partial Public Class frmReportsProAdmin
 
     End Sub
     Private Sub cmdExportMulti_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdExport.Click
+        ' The range dialog may have left a range's UID here; the export starts with this report checked.
+        gloFormLoadModifier = txtReportID.Text
         frmExportReports.Show()
     End Sub
 #End Region

@@ -47,6 +47,8 @@ Namespace Tests
                 Pump()
                 work(frmAddEditReportRanges)
                 Click(frmAddEditReportRanges, "cmdOK_Click")
+                ' A refused OK leaves the dialog open: the test fails instead of waiting.
+                Assert.Equal(DialogResult.OK, frmAddEditReportRanges.DialogResult)
             End Sub)
         End Sub
 
@@ -55,6 +57,8 @@ Namespace Tests
             Dim sFile As String = Path.Combine(Directory.CreateDirectory(Path.Combine(Path.GetTempPath, "rp-export")).FullName, "Reports.rptpro")
             Click(adm, "cmdExportMulti_Click")
             Dim exp As frmExportReports = frmExportReports
+            ' The window opens with the report being administered checked.
+            Assert.Equal({adm.txtReportID.Text}, exp.lstReports.CheckedItems.Cast(Of String))
             Click(exp, "cmdNone_Click")
             For Each sID As String In sIDs
                 exp.lstReports.SetItemChecked(exp.lstReports.Items.IndexOf(sID), True)
@@ -73,8 +77,8 @@ Namespace Tests
 
         <Fact>
         Public Sub Open_LoadsTheChosenReport()
-            Admin(3, Sub(adm)
-                Assert.Equal({"VIEWS", "Big Aetna Charges", "VIEWS.rpt", RptFile.Length.ToString}, {adm.txtReportID.Text, adm.txtReportName.Text, adm.txtReportFileName.Text, adm.lblFileSize.Text})
+            Admin(2, Sub(adm)
+                Assert.Equal({"BIGAETNA", "Big Aetna Charges", "BIGAETNA.rpt", "36"}, {adm.txtReportID.Text, adm.txtReportName.Text, adm.txtReportFileName.Text, adm.lblFileSize.Text})
                 Assert.StartsWith("SELECT * FROM BIG_AET", adm.txtSQL.Text)
                 Assert.True(adm.optOnePractice.Checked)
                 Assert.False(adm.ckDontClean.Checked)
@@ -84,13 +88,13 @@ Namespace Tests
                 Assert.Equal({"BIG_CHARGES", "BIG_AET"}, Cells(adm.flxViews, 1))
                 Assert.Equal({"Amount"}, Cells(adm.flxRanges, 1))
                 Assert.Equal({"@MinAmount"}, Cells(adm.flxRanges, 5))
-                Assert.Equal({"CHG1", "MULTI", "NOFILE", "VIEWS"}, Cells(adm.flxDisplayOrder, 0))
+                Assert.Equal({"CHARGES", "ALLCHARGES", "BIGAETNA", "NOFILE"}, Cells(adm.flxDisplayOrder, 0))
             End Sub)
         End Sub
 
         <Fact>
         Public Sub Save_WritesViewOrderDisplayOrderDontCleanAndSql()
-            Dim frm As frmReportsPro = Admin(3, Sub(adm)
+            Dim frm As frmReportsPro = Admin(2, Sub(adm)
                 adm.flxViews.CurrentCell = adm.flxViews.Rows(1).Cells(1)
                 Click(adm, "cmdViewRowUp_Click")
                 adm.flxDisplayOrder.CurrentCell = adm.flxDisplayOrder.Rows(3).Cells(0)
@@ -100,7 +104,7 @@ Namespace Tests
                 Click(adm, "cmdOrderUp_Click")
                 adm.flxDisplayOrder.CurrentCell = adm.flxDisplayOrder.Rows(0).Cells(0)
                 Click(adm, "cmdOrderDown_Click")
-                Assert.Equal({"MULTI", "VIEWS", "CHG1", "NOFILE"}, Cells(adm.flxDisplayOrder, 0))
+                Assert.Equal({"ALLCHARGES", "NOFILE", "CHARGES", "BIGAETNA"}, Cells(adm.flxDisplayOrder, 0))
                 adm.ckDontClean.Checked = True
                 Click(adm, "cmdLock_Click")
                 Assert.True(adm.txtSQL.Enabled)
@@ -108,8 +112,8 @@ Namespace Tests
                 Click(adm, "cmdSave_Click")
             End Sub)
             Assert.Equal("BIG_AET", Sql("SELECT VIEW_NAME FROM [ReportsPro].[dbo].[CUSTOM_REPORT_VIEWS] WHERE VIEW_ORDER = 1"))
-            Assert.Equal("SELECT * FROM BIG_AET", Sql("SELECT Report_SQL FROM [ReportsPro].[dbo].[CUSTOM_REPORTS] WHERE REPORTID = 'VIEWS' AND DONTCLEAN = 1"))
-            Assert.Equal({"Charges In All Practices", "Big Aetna Charges", "Charges", "No File"}, frm.cboReport.Items.Cast(Of String))
+            Assert.Equal("SELECT * FROM BIG_AET", Sql("SELECT Report_SQL FROM [ReportsPro].[dbo].[CUSTOM_REPORTS] WHERE REPORTID = 'BIGAETNA' AND DONTCLEAN = 1"))
+            Assert.Equal({"Charges In All Practices", "No File", "Charges", "Big Aetna Charges"}, frm.cboReport.Items.Cast(Of String))
         End Sub
 
         <Fact>
@@ -127,7 +131,7 @@ Namespace Tests
                 Click(adm, "cmdDeleteCrystal_Click")
                 Assert.Equal("", adm.txtReportFileName.Text & adm.lblFileSize.Text)
             End Sub)
-            Assert.Equal(0, CInt(Sql("SELECT COUNT(*) FROM [ReportsPro].[dbo].[CUSTOM_REPORTS] WHERE REPORTID = 'CHG1' AND Report_File_Data IS NOT NULL")))
+            Assert.Equal(0, CInt(Sql("SELECT COUNT(*) FROM [ReportsPro].[dbo].[CUSTOM_REPORTS] WHERE REPORTID = 'CHARGES' AND Report_File_Data IS NOT NULL")))
             Assert.False(frm.cmdPreview.Enabled)
             frm.cmdPreview.Enabled = True
             Click(frm, "cmdPreview_Click")
@@ -141,7 +145,7 @@ Namespace Tests
                 Click(adm, "cmdSaveAs_Click")
             End Sub)
             Assert.Equal("Copy of Charges", Sql("SELECT Report_Name FROM [ReportsPro].[dbo].[CUSTOM_REPORTS] WHERE REPORTID = 'CHG2' AND Report_File_Data IS NOT NULL"))
-            Assert.Equal(2, CInt(Sql("SELECT COUNT(*) FROM [ReportsPro].[dbo].[CUSTOM_REPORT_RANGES] WHERE REPORTID = 'CHG2'")))
+            Assert.Equal(3, CInt(Sql("SELECT COUNT(*) FROM [ReportsPro].[dbo].[CUSTOM_REPORT_RANGES] WHERE REPORTID = 'CHG2'")))
             Assert.Contains("Copy of Charges", frm.cboReport.Items.Cast(Of String))
         End Sub
 
@@ -159,11 +163,12 @@ Namespace Tests
                     Click(dlg, "cmdOK_Click")
                     dlg.cboTables.SelectedIndex = 0 : Pump()
                     Click(dlg, "cmdOK_Click")
-                    dlg.txtRangeField.Text = "[AMOUNT]"
+                    ' A bare name gets its brackets.
+                    dlg.txtRangeField.Text = "AMOUNT"
                 End Sub)
                 Assert.Equal({"Parameter names are required", "Please specify the field in your query this range refers to.", "Please specify a label to use.", "Your field must refer to a table in your source query. Please select a table name. If no table names are available, please properly fill in the source query on the administration screen.", "The field name you selected does not exist in the table you selected."}, Messages)
                 Assert.Equal("[CHARGES].[AMOUNT]", Cells(adm.flxRanges, 4).Last)
-                adm.flxRanges.CurrentCell = adm.flxRanges.Rows(0).Cells(1)
+                adm.flxRanges.CurrentCell = adm.flxRanges.Rows(1).Cells(1)
                 Range(adm, "Edit", Sub(dlg)
                     Assert.Equal({"Insurance", "[INSURANCE_CODE]"}, {dlg.txtRangeLabel.Text, dlg.txtRangeField.Text})
                     dlg.optFormula.Checked = True
@@ -171,23 +176,25 @@ Namespace Tests
                     dlg.txtFormula.Text = "[CHARGES].[AMOUNT] * 2"
                 End Sub)
                 Assert.Equal("Please specify the formula to use", Messages.Last)
-                ' Copies the VIEWS report's variable range.
+                ' Copies the BIGAETNA report's variable range.
                 Range(adm, "Insert", Sub(dlg)
                     Answers.Enqueue("Amount")
                     Click(dlg, "cmdCopy_Click")
                     Assert.True(dlg.optVariables.Checked)
                 End Sub)
             End Sub)
-            Assert.Equal("[CHARGES].[AMOUNT] * 2", Sql("SELECT RANGE_FORMULA FROM [ReportsPro].[dbo].[CUSTOM_REPORT_RANGES] WHERE REPORTID = 'CHG1' AND RANGE_LABEL = 'Insurance' AND RANGE_FIELD = ''"))
-            Assert.Equal("@MINAMT", Sql("SELECT LEFT_VARIABLE FROM [ReportsPro].[dbo].[CUSTOM_REPORT_RANGES] WHERE REPORTID = 'CHG1' AND RIGHT_VARIABLE = '@MAXAMT'"))
+            Assert.Equal("[CHARGES].[AMOUNT] * 2", Sql("SELECT RANGE_FORMULA FROM [ReportsPro].[dbo].[CUSTOM_REPORT_RANGES] WHERE REPORTID = 'CHARGES' AND RANGE_LABEL = 'Insurance' AND RANGE_FIELD = ''"))
+            Assert.Equal("@MINAMT", Sql("SELECT LEFT_VARIABLE FROM [ReportsPro].[dbo].[CUSTOM_REPORT_RANGES] WHERE REPORTID = 'CHARGES' AND RIGHT_VARIABLE = '@MAXAMT'"))
         End Sub
 
         <Fact>
         Public Sub Export_ZipsTheCheckedReports()
             Admin(0, Sub(adm)
-                Dim entries = Export(adm, "CHG1", "NOFILE")
-                Assert.Equal({"CHG1.rpt", "CHG1.ssq", "NOFILE.ssq"}, entries.Keys.OrderBy(Function(k) k))
-                Assert.Equal(Text.Encoding.ASCII.GetString(RptFile), entries("CHG1.rpt"))
+                ' The range dialog hands a range's key on through the same global.
+                Dialog(Sub() Click(adm, "cmdInsertRow_Click"), Sub() Click(frmAddEditReportRanges, "cmdCancel_Click"))
+                Dim entries = Export(adm, "CHARGES", "NOFILE")
+                Assert.Equal({"CHARGES.rpt", "CHARGES.ssq", "NOFILE.ssq"}, entries.Keys.OrderBy(Function(k) k))
+                Assert.StartsWith("@PracticeName" & vbLf & "@FromDate" & vbLf, entries("CHARGES.rpt"))
                 Assert.Equal({"2 reports have been successfully exported"}, Messages)
             End Sub)
             Assert.Equal({"Reports.rptpro"}, Directory.GetFiles(Path.Combine(Path.GetTempPath, "rp-export")).Select(Function(f) Path.GetFileName(f)))
@@ -196,7 +203,7 @@ Namespace Tests
         <Fact>
         Public Sub SaveAs_RefusesALongBadOrUsedCode()
             Admin(0, Sub(adm)
-                For Each sCode As String In {"ABCDEFGHIJK", "AB-1", "multi", ""}
+                For Each sCode As String In {"ABCDEFGHIJK", "AB-1", "charges", ""}
                     Answers.Enqueue(sCode)
                     Click(adm, "cmdSaveAs_Click")
                 Next
@@ -207,30 +214,30 @@ Namespace Tests
 
         <Fact>
         Public Sub MoveRow_KeepsTheEdgeRowsInPlace()
-            Admin(3, Sub(adm)
+            Admin(2, Sub(adm)
                 Dim flx As DataGridView = adm.flxDisplayOrder
                 For Each sButton As String In {"cmdOrderUp_Click", "cmdTop_Click", "cmdOrderDown_Click", "cmdBottom_Click"}
                     flx.CurrentCell = flx.Rows(If(sButton.Contains("Up") Or sButton.Contains("Top"), 0, 3)).Cells(0)
                     Click(adm, sButton)
-                    Assert.Equal({"CHG1", "MULTI", "NOFILE", "VIEWS"}, Cells(flx, 0))
+                    Assert.Equal({"CHARGES", "ALLCHARGES", "BIGAETNA", "NOFILE"}, Cells(flx, 0))
                 Next
                 MoveRow(-9, flx)
-                Assert.Equal({"VIEWS", "CHG1", "MULTI", "NOFILE"}, Cells(flx, 0))
+                Assert.Equal({"NOFILE", "CHARGES", "ALLCHARGES", "BIGAETNA"}, Cells(flx, 0))
                 Assert.Equal(0, flx.CurrentCell.RowIndex)
             End Sub)
         End Sub
 
         <Fact>
         Public Sub Ssq_HoldsTheRangesViewsAndReport()
-            Admin(3, Sub(adm)
+            Admin(2, Sub(adm)
                 Assert.Equal(("INSERT INTO [CUSTOM_REPORT_RANGES] ([REPORTID], [RANGE_LABEL], [RANGE_TYPE], [LOOKUP_SQL], [RANGE_FIELD], [RANGE_FORMULA], [LEFT_PARAMETER], [RIGHT_PARAMETER], [LEFT_VARIABLE], [RIGHT_VARIABLE], [RANGE_ORDER]) " &
-                    "VALUES ('VIEWS', 'Amount', 0, '', '', '', '@MinAmount', '@MaxAmount', '@MINAMT', '@MAXAMT', 0); ~" &
-                    "INSERT INTO [CUSTOM_REPORT_VIEWS] ([REPORTID],[VIEW_INSTRUCTIONS],[VIEW_NAME], [VIEW_ORDER]) VALUES ('VIEWS', @ViewSQL0,'BIG_CHARGES', 1); ~" &
+                    "VALUES ('BIGAETNA', 'Amount', 0, '', '', '', '@MinAmount', '@MaxAmount', '@MINAMT', '@MAXAMT', -1); ~" &
+                    "INSERT INTO [CUSTOM_REPORT_VIEWS] ([REPORTID],[VIEW_INSTRUCTIONS],[VIEW_NAME], [VIEW_ORDER]) VALUES ('BIGAETNA', @ViewSQL0,'BIG_CHARGES', 1); ~" &
                     "@ViewSQL0=CREATE VIEW BIG_CHARGES AS SELECT * FROM CHARGES WHERE AMOUNT > 100~" &
-                    "INSERT INTO [CUSTOM_REPORT_VIEWS] ([REPORTID],[VIEW_INSTRUCTIONS],[VIEW_NAME], [VIEW_ORDER]) VALUES ('VIEWS', @ViewSQL1,'BIG_AET', 2); ~" &
+                    "INSERT INTO [CUSTOM_REPORT_VIEWS] ([REPORTID],[VIEW_INSTRUCTIONS],[VIEW_NAME], [VIEW_ORDER]) VALUES ('BIGAETNA', @ViewSQL1,'BIG_AET', 2); ~" &
                     "@ViewSQL1=CREATE VIEW BIG_AET AS SELECT * FROM BIG_CHARGES WHERE INSURANCE_CODE = 'AET'~" &
-                    "INSERT INTO [CUSTOM_REPORTS] ([REPORTID],[Report_Name],[Report_SQL], [MultiPractice], [Output], [DONTCLEAN]) VALUES ('VIEWS','Big Aetna Charges', @RptSQL0, 0, 0, 0); ~" &
-                    "@RptSQL0=SELECT * FROM BIG_AET WHERE AMOUNT BETWEEN @MINAMT AND @MAXAMT~").Replace("~", Chr(30)), Export(adm, "VIEWS")("VIEWS.ssq"))
+                    "INSERT INTO [CUSTOM_REPORTS] ([REPORTID],[Report_Name],[Report_SQL], [MultiPractice], [Output], [DONTCLEAN]) VALUES ('BIGAETNA','Big Aetna Charges', @RptSQL0, 0, 0, 0); ~" &
+                    "@RptSQL0=SELECT * FROM BIG_AET WHERE AMOUNT BETWEEN @MINAMT AND @MAXAMT~").Replace("~", Chr(30)), Export(adm, "BIGAETNA")("BIGAETNA.ssq"))
             End Sub)
         End Sub
     End Class

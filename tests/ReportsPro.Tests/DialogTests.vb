@@ -6,6 +6,7 @@ Namespace Tests
     ''' connection.
     ''' </summary>
     Public Class DialogTests
+        ''' <summary>Starts behind the licensing dialog, then opens a new one.</summary>
         Private Function ShowSettings() As frmSettings
             StartMain()
             My.Forms.frmSettings.Show()
@@ -44,7 +45,7 @@ Namespace Tests
             Assert.NotEqual(Color.LightGreen, frm.txtActivationKey.BackColor)
             Click(frm, "cmdOK_Click")
             Assert.Equal({"You must enter a valid serial number and activation key to continue..."}, Messages)
-            Assert.Equal(0, CInt(Sql("SELECT COUNT(*) FROM [ReportsPro].[dbo].[SETTINGS]")))
+            Assert.Equal(0, CInt(Sql("SELECT COUNT(*) FROM [ReportsPro].[dbo].[SETTINGS] WHERE [SERIAL] = 'SN-1234567'")))
             Assert.Equal(0, CInt(Sql("SELECT COUNT(*) FROM [Lytec SharedData].[dbo].[rginf]")))
         End Sub
 

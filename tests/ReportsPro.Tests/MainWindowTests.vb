@@ -8,71 +8,94 @@ Namespace Tests
     ''' </summary>
     Public Class MainWindowTests
         <Fact>
-        Public Sub Start_CreatesDatabaseOnceThenListsPracticesAndReports()
+        Public Sub Start_CreatesDatabaseOnceThenListsPracticesAndTheStartingReports()
             Sql("DROP DATABASE IF EXISTS [ReportsPro]")
             Dim frm As frmReportsPro = StartMain()
-            Assert.Equal(6, frm.lstStatus.Items.Count)
-            Assert.Contains("Creating the report views", frm.lstStatus.Items.Cast(Of String))
+            Assert.Equal(7, frm.lstStatus.Items.Count)
+            Assert.Contains("Adding the starting reports", frm.lstStatus.Items.Cast(Of String))
             Assert.Equal(-1333, frm.pnlSetup.Left)
             Assert.Equal({Demo, Second}, frm.cboPractice.Items.Cast(Of String))
             Assert.Equal({Demo, Second}, frm.lstPractices.Items.Cast(Of String))
-            CloseAll()
-            Reports()
-            frm = StartMain()
-            Assert.Empty(frm.lstStatus.Items)
-            Assert.Equal({"Charges", "Charges In All Practices", "No File", "Big Aetna Charges"}, frm.cboReport.Items.Cast(Of String))
+            Assert.Equal({"Charges", "Charges In All Practices", "Big Aetna Charges"}, frm.cboReport.Items.Cast(Of String))
             Assert.Equal(0, frm.cboReport.SelectedIndex)
             Assert.Equal("ReportsPro", cnSQL.Database)
+            CloseAll()
+            frm = StartMain()
+            Assert.Empty(frm.lstStatus.Items)
+        End Sub
+
+        <Fact>
+        Public Sub Start_EndsWhenTheLicensingDialogIsCancelled()
+            Dim frm As frmReportsPro = My.Forms.frmReportsPro
+            Answers.Enqueue("Cancel")
+            StartMain()
+            Assert.True(frm.IsDisposed)
+            Assert.Empty(frm.cboPractice.Items)
+            Assert.Empty(frm.cboReport.Items)
         End Sub
 
         <Fact>
         Public Sub ChooseReport_BuildsRangesAndPracticeChoice()
             Reports()
             Dim frm As frmReportsPro = StartMain()
-            ' RANGE_ORDER puts Insurance (a lookup) before Service Date (a calendar).
-            Assert.Equal("Insurance", Range(frm, "lblRange1").Text)
-            Assert.IsType(Of TextBox)(Range(frm, "txtTL1"))
-            Assert.NotNull(Range(frm, "cmdTR1"))
-            Assert.Equal("Service Date", Range(frm, "lblRange2").Text)
-            Assert.IsType(Of MaskedTextBox)(Range(frm, "txtDR2"))
-            Assert.NotNull(Range(frm, "cmdDL2"))
+            ' RANGE_ORDER lists Service Date (a calendar), Insurance (a lookup), Patient (a textbox).
+            Assert.Equal("Service Date", Range(frm, "lblRange1").Text)
+            Assert.IsType(Of MaskedTextBox)(Range(frm, "txtDR1"))
+            Assert.NotNull(Range(frm, "cmdDL1"))
+            Assert.Equal("Insurance", Range(frm, "lblRange2").Text)
+            Assert.IsType(Of TextBox)(Range(frm, "txtTL2"))
+            Assert.NotNull(Range(frm, "cmdTR2"))
+            Assert.Equal("Patient", Range(frm, "lblRange3").Text)
+            Assert.IsType(Of TextBox)(Range(frm, "txtTR3"))
+            Assert.Null(Range(frm, "cmdTR3"))
             Assert.Equal({frm.tabRanges}, frm.tabsReportsPro.TabPages.Cast(Of TabPage))
             Assert.True(frm.cmdPreview.Enabled)
-            frm.cboPractice.SelectedIndex = 0
-            Assert.True(frm.cmdExcel.Enabled)
 
+            ' No practice in the box: Preview and Print follow the checked practices.
             frm.cboReport.SelectedIndex = 1
             Assert.Contains(frm.tabPractices, frm.tabsReportsPro.TabPages.Cast(Of TabPage))
             Assert.False(frm.cboPractice.Visible)
+            frm.lstPractices.SetItemChecked(1, True)
+            Assert.True(frm.cmdPreview.Enabled And frm.cmdPrint.Enabled)
+            Click(frm, "cmdPreview_Click")
+            Dim sText As String = ViewerText()
+            Assert.Contains("S103", sText)
+            Assert.DoesNotContain("P001", sText)
+            My.Forms.frmRptViewer.Close()
             Click(frm, "cmdAllDatabases_Click")
             Assert.Equal(2, frm.lstPractices.CheckedItems.Count)
             Click(frm, "cmdNoneDatabases_Click")
             Assert.Equal(0, frm.lstPractices.CheckedItems.Count)
+            Assert.False(frm.cmdPreview.Enabled Or frm.cmdPrint.Enabled)
 
-            frm.cboReport.SelectedIndex = 2
+            frm.cboReport.SelectedIndex = 3
             Assert.False(frm.cmdPreview.Enabled)
             Assert.False(frm.cmdPrint.Enabled)
+            ' Excel needs a practice, not a report file.
+            frm.cboPractice.SelectedIndex = 0
+            Assert.True(frm.cmdExcel.Enabled)
+            Assert.False(frm.cmdPreview.Enabled)
         End Sub
 
         <Fact>
         Public Sub Calendar_PresetsFromAValidDateAndWritesThePick()
             Reports()
             Dim frm As frmReportsPro = StartMain()
-            Dim txt As MaskedTextBox = CType(Range(frm, "txtDL2"), MaskedTextBox)
+            Dim txt As MaskedTextBox = CType(Range(frm, "txtDL1"), MaskedTextBox)
             txt.Text = "03/15/2024"
-            ClickRange(frm, "cmdDL2")
+            ClickRange(frm, "cmdDL1")
             Assert.Equal(#3/15/2024#, frm.cal.SelectionStart)
             Assert.Equal(txt.Right - frm.pnlCalendar.Width, frm.pnlCalendar.Left)
-            Assert.Equal(Range(frm, "cmdDL2").Bottom, frm.pnlCalendar.Top)
+            Assert.Equal(Range(frm, "cmdDL1").Bottom, frm.pnlCalendar.Top)
             frm.cal.SetDate(#4/1/2024#)
             Invoke(frm, "cal_DateSelected", frm.cal, New DateRangeEventArgs(#4/1/2024#, #4/1/2024#))
             Assert.Equal("04/01/2024", txt.Text)
             Invoke(frm, "cal_LostFocus", frm.cal, EventArgs.Empty)
             Assert.Equal(-1333, frm.pnlCalendar.Left)
             ' A partly typed date leaves the calendar where it was.
-            Dim txtRight As MaskedTextBox = CType(Range(frm, "txtDR2"), MaskedTextBox)
+            Dim txtRight As MaskedTextBox = CType(Range(frm, "txtDR1"), MaskedTextBox)
             txtRight.Text = "05/"
-            ClickRange(frm, "cmdDR2")
+            ClickRange(frm, "cmdDR1")
             Assert.Equal(#4/1/2024#, frm.cal.SelectionStart)
             Assert.Equal(txtRight.Right - frm.pnlCalendar.Width, frm.pnlCalendar.Left)
         End Sub
@@ -81,22 +104,30 @@ Namespace Tests
         Public Sub Lookup_PicksFromThePracticeOrEveryCheckedPractice()
             Reports()
             Dim frm As frmReportsPro = StartMain()
-            ClickRange(frm, "cmdTL1")
+            ClickRange(frm, "cmdTL2")
             Assert.Equal({"You can only use the lookup feature if you select a practice"}, Messages)
             frm.cboPractice.SelectedIndex = 0
-            Answers.Enqueue("BCBS")
-            ClickRange(frm, "cmdTR1")
-            Assert.Equal("BCBS", Range(frm, "txtTR1").Text)
+            For Each sEnd As String In {"L", "R"}
+                Answers.Enqueue("BCBS")
+                ClickRange(frm, "cmdT" & sEnd & "2")
+                Assert.Equal("BCBS", Range(frm, "txtT" & sEnd & "2").Text)
+            Next
+            ' The picked code narrows the report to that insurance.
+            Click(frm, "cmdPreview_Click")
+            Dim sText As String = ViewerText()
+            Assert.Contains("P004", sText)
+            Assert.DoesNotContain("AET", sText)
+            My.Forms.frmRptViewer.Close()
 
             frm.cboReport.SelectedIndex = 1
             Messages.Clear()
-            ClickRange(frm, "cmdTL1")
+            ClickRange(frm, "cmdTL2")
             Assert.Equal({"You cannot use the lookup function without selecting at least one practice"}, Messages)
             Click(frm, "cmdAllDatabases_Click")
             ' UHC is only in the second practice: the lookup unites both.
             Answers.Enqueue("UHC")
-            ClickRange(frm, "cmdTL1")
-            Assert.Equal("UHC", Range(frm, "txtTL1").Text)
+            ClickRange(frm, "cmdTL2")
+            Assert.Equal("UHC", Range(frm, "txtTL2").Text)
         End Sub
 
         <Fact>
@@ -104,23 +135,28 @@ Namespace Tests
             Reports()
             Dim frm As frmReportsPro = StartMain()
             frm.cboPractice.SelectedIndex = 0
-            Range(frm, "txtDL2").Text = "02/01/2024"
-            Range(frm, "txtDR2").Text = "06/30/2024"
+            Range(frm, "txtDL1").Text = "02/01/2024"
+            Range(frm, "txtDR1").Text = "06/30/2024"
+            Range(frm, "txtTL3").Text = "P002"
+            Range(frm, "txtTR3").Text = "P003"
             Click(frm, "cmdPreview_Click")
             Dim sText As String = ViewerText()
             Assert.Contains("@PracticeName=" & Demo, sText)
             Assert.Contains("@FromDate=02/01/2024", sText)
+            Assert.Contains("@FromPatient=P002", sText)
             Assert.Contains("P002", sText)
             Assert.Contains("P003", sText)
+            ' P001's charge of 03/22 is in the dates but not in the patients; P004's is in neither.
+            Assert.DoesNotContain("P001", sText)
             Assert.DoesNotContain("P004", sText)
-            Assert.True(File.Exists(gloSharedDataFolder & "CHG1.rpt"))
+            Assert.True(File.Exists(gloSharedDataFolder & "CHARGES.rpt"))
             My.Forms.frmRptViewer.Close()
 
-            Range(frm, "txtDL2").Text = "01/01/2030"
+            Range(frm, "txtDL1").Text = "01/01/2030"
             Click(frm, "cmdPreview_Click")
             Pump()
             Assert.Equal({"There is nothing to print"}, Messages)
-            frm.cboReport.SelectedIndex = 2
+            frm.cboReport.SelectedIndex = 3
             frm.cmdPreview.Enabled = True
             Click(frm, "cmdPreview_Click")
             Assert.StartsWith("A crystal reports rpt file has not been imported", Messages.Last)
@@ -130,7 +166,7 @@ Namespace Tests
         Public Sub Preview_CreatesTheReportsViewsInOrderAndReplacesVariables()
             Reports()
             Dim frm As frmReportsPro = StartMain()
-            frm.cboReport.SelectedIndex = 3
+            frm.cboReport.SelectedIndex = 2
             frm.cboPractice.SelectedIndex = 0
             Range(frm, "txVTL1").Text = "100"
             Range(frm, "txVTR1").Text = "200"
@@ -154,7 +190,7 @@ Namespace Tests
             frm.lstPractices.SetItemChecked(1, True)
             Click(frm, "cmdPrint_Click")
             Pump(800)
-            Dim sText As String = File.ReadAllText(Path.Combine(sFolder, "MULTI.rpt.printout.txt"))
+            Dim sText As String = File.ReadAllText(Path.Combine(sFolder, "ALLCHARGES.rpt.printout.txt"))
             Assert.Contains("P004", sText)
             Assert.Contains("S103", sText)
             Assert.False(Application.OpenForms.Cast(Of Form).Any(Function(f) TypeOf f Is frmRptViewer))
@@ -166,8 +202,8 @@ Namespace Tests
             Dim sFile As String = Path.Combine(Path.GetTempPath, "rp-test.xls")
             Dim frm As frmReportsPro = StartMain()
             frm.cboPractice.SelectedIndex = 0
-            Range(frm, "txtDL2").Text = "01/01/2024"
-            Range(frm, "txtDR2").Text = "03/31/2024"
+            Range(frm, "txtDL1").Text = "01/01/2024"
+            Range(frm, "txtDR1").Text = "03/31/2024"
             Answers.Enqueue(sFile)
             Click(frm, "cmdExcel_Click")
             Dim sheet = ReadXls(sFile)

@@ -34,6 +34,16 @@ Namespace Tests
                         ' Microsoft.VisualBasic's InputBox.
                         frm.Controls.OfType(Of TextBox).First.Text = sAnswer
                         frm.DialogResult = DialogResult.OK
+                    Case "frmSettings"
+                        ' The licensing dialog: no key passes the activation check, so a test
+                        ' begins behind it by setting the key box's green state itself.
+                        Dim dlg As frmSettings = CType(frm, frmSettings)
+                        If sAnswer = "Cancel" Then
+                            dlg.cmdCancel.PerformClick()
+                        Else
+                            dlg.txtActivationKey.BackColor = Color.LightGreen
+                            dlg.cmdOK.PerformClick()
+                        End If
                     Case "frmLookupReportsPro", "frmLookup"
                         ' Picks the row whose first value is the answer.
                         Dim flx As DataGridView = frm.Controls.OfType(Of DataGridView).First
@@ -79,7 +89,10 @@ Namespace Tests
             Loop
         End Sub
 
-        ''' <summary>Opens the main window as the program's start does, on the stand-in.</summary>
+        ''' <summary>
+        ''' Opens the main window as the program's start does, on the stand-in; the licensing
+        ''' dialog it shows is answered with the next answer.
+        ''' </summary>
         Public Function StartMain() As frmReportsPro
             Pump(0)
             My.Forms.frmReportsPro.Show()
