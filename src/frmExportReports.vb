@@ -86,14 +86,23 @@ Public Class frmExportReports
                                     'DO NOTHING
                                 Else
                                     Select Case dtResults.Columns(c).DataType.ToString
-                                        ' ToString follows the current culture, so date and number
-                                        ' text matches the exporting machine's regional settings.
+                                        ' NULL stays NULL. Dates and numbers are written in the
+                                        ' invariant forms (dates as yyyy-MM-ddTHH:mm:ss), which read
+                                        ' the same under any regional settings.
                                         Case "System.String", "System.DateTime"
                                             sFilter = sFilter & ", [" & dtResults.Columns(c).ColumnName & "]"
-                                            SSQInsert = SSQInsert & ", '" & dtResults.Rows(i).Item(c).ToString.Replace("'", "''") & "'"
+                                            If IsDBNull(dtResults.Rows(i).Item(c)) Then
+                                                SSQInsert = SSQInsert & ", NULL"
+                                            Else
+                                                SSQInsert = SSQInsert & ", '" & If(TypeOf dtResults.Rows(i).Item(c) Is Date, CDate(dtResults.Rows(i).Item(c)).ToString("s"), dtResults.Rows(i).Item(c).ToString).Replace("'", "''") & "'"
+                                            End If
                                         Case "System.Decimal", "System.Byte", "System.Int32", "System.Single"
                                             sFilter = sFilter & ", [" & dtResults.Columns(c).ColumnName & "]"
-                                            SSQInsert = SSQInsert & ", " & dtResults.Rows(i).Item(c).ToString
+                                            If IsDBNull(dtResults.Rows(i).Item(c)) Then
+                                                SSQInsert = SSQInsert & ", NULL"
+                                            Else
+                                                SSQInsert = SSQInsert & ", " & Convert.ToString(dtResults.Rows(i).Item(c), Globalization.CultureInfo.InvariantCulture)
+                                            End If
                                     End Select
                                 End If
                             Next
@@ -174,9 +183,8 @@ Public Class frmExportReports
 
                     FilePath = picPath.Substring(0, picPath.LastIndexOf("\") + 1)
                     sFile = FilePath & lstReports.CheckedItems.Item(X).ToString & ".ssq"
-                    ' True opens in append mode, so an existing file with this name is added to
-                    ' rather than replaced.
-                    Dim sw As New StreamWriter(sFile, True)
+                    ' False replaces any file of this name, such as one left by an earlier export.
+                    Dim sw As New StreamWriter(sFile, False)
                     sw.Write(SqlStr)
                     sw.Close()
                     filesToZip.Add(sFile)

@@ -312,6 +312,7 @@ Partial Public Class frmReportsPro
                     End Using
                 Catch ex As SqlException
                     MsgBox(ex.Message)
+                    Return False
                 End Try
 
             End Using
@@ -398,7 +399,7 @@ Partial Public Class frmReportsPro
                     End Using
                 Catch ex As SqlException
                     MsgBox(ex.Message)
-
+                    Return False
                 End Try
 
             End Using
@@ -415,12 +416,12 @@ Partial Public Class frmReportsPro
             ' with the file extension or Excel is not installed.
             MsgBox(ex.Message, MsgBoxStyle.OkOnly, "Error Opening CSV File")
         End Try
+        Return True
     End Function
 
     Private Sub cmdExcel_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdExcel.Click
-        cdlSaveExcelAs.ShowDialog()
-
-        If cdlSaveExcelAs.FileName <> "" Then
+        ' A cancelled dialog keeps the last file name, so only OK runs the export.
+        If cdlSaveExcelAs.ShowDialog() = DialogResult.OK AndAlso cdlSaveExcelAs.FileName <> "" Then
             RunReport("Excel", cdlSaveExcelAs.FileName)
         End If
 

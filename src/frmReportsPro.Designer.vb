@@ -283,7 +283,7 @@ Partial Class frmReportsPro
         Me.flxRanges.ColumnHeadersDefaultCellStyle = DataGridViewCellStyle2
         Me.flxRanges.ColumnHeadersHeightSizeMode = System.Windows.Forms.DataGridViewColumnHeadersHeightSizeMode.AutoSize
         Me.flxRanges.ColumnHeadersVisible = False
-        Me.flxRanges.Columns.AddRange(New System.Windows.Forms.DataGridViewColumn() {Me.colSpace1, Me.colLeft, Me.colLookup1, Me.colMiddle, Me.colRight, Me.colLookup2})
+        Me.flxOptions.Columns.AddRange(New System.Windows.Forms.DataGridViewColumn() {Me.colSpace1, Me.colLeft, Me.colLookup1, Me.colMiddle, Me.colRight, Me.colLookup2})
         DataGridViewCellStyle22.Alignment = System.Windows.Forms.DataGridViewContentAlignment.MiddleLeft
         DataGridViewCellStyle22.BackColor = System.Drawing.SystemColors.Window
         DataGridViewCellStyle22.Font = New System.Drawing.Font("Microsoft Sans Serif", 8.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))

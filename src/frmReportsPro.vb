@@ -105,7 +105,7 @@ Partial Public Class frmReportsPro
                         If dr.HasRows Then
                             tabsReportsPro.TabPages.Add(tabOptions)
                             Do While dr.Read
-                                If Not IsDBNull(dr.Item("RANGE_TYPE")) Then
+                                If Not IsDBNull(dr.Item("OPTION_TYPE")) Then
                                     ' Each option is preceded by a 7-pixel spacer row built from
                                     ' invisible cells.
                                     drwNew = New DataGridViewRow
@@ -119,14 +119,14 @@ Partial Public Class frmReportsPro
                                     drwNew.Cells(colLookup2.Index).Value = bImage
                                     drwNew.Cells(colRight.Index).Style = objStyle
                                     drwNew.Height = 7
-                                    flxRanges.Rows.AddRange(New DataGridViewRow() {drwNew})
+                                    flxOptions.Rows.AddRange(New DataGridViewRow() {drwNew})
                                     drwNew = New DataGridViewRow
-                                    drwNew.CreateCells(flxRanges)
-                                    drwNew.Cells(colSpace1.Index).Value = dr.Item("RANGE_LABEL").ToString
+                                    drwNew.CreateCells(flxOptions)
+                                    drwNew.Cells(colSpace1.Index).Value = dr.Item("OPTION_LABEL").ToString
                                     ' The lookup cell Tag records the range type: 0 means no
                                     ' button, 1 means lookup and 2 means calendar.
                                     ' flxRanges_CellContentClick reads this Tag.
-                                    Select Case dr.Item("RANGE_TYPE")
+                                    Select Case dr.Item("OPTION_TYPE")
                                         Case 0
                                             drwNew.Cells(colLookup1.Index).Value = bImage
                                             drwNew.Cells(colLookup1.Index).Style = objStyle
@@ -151,7 +151,7 @@ Partial Public Class frmReportsPro
                                             drwNew.Cells(colLookup2.Index).AdjustCellBorderStyle(mask1, mask1, True, True, True, True)
                                     End Select
                                     drwNew.Height = 20
-                                    flxRanges.Rows.AddRange(New DataGridViewRow() {drwNew})
+                                    flxOptions.Rows.AddRange(New DataGridViewRow() {drwNew})
                                 End If
                             Loop
                         End If
@@ -367,16 +367,17 @@ Partial Public Class frmReportsPro
         Next
     End Sub
 
-    Private Sub flxRanges_CellContentClick(sender As System.Object, e As System.Windows.Forms.DataGridViewCellEventArgs) Handles flxRanges.CellContentClick
+    Private Sub flxRanges_CellContentClick(sender As System.Object, e As System.Windows.Forms.DataGridViewCellEventArgs) Handles flxOptions.CellContentClick
         Select Case e.ColumnIndex
             Case colLookup1.Index
-                If flxRanges.Rows(e.RowIndex).Cells(e.ColumnIndex).Tag = 2 Then
+                If flxOptions.Rows(e.RowIndex).Cells(e.ColumnIndex).Tag = 2 Then
                     ' For a calendar cell, the date goes to the cell on its left, and the panel
-                    ' opens under the button image.
-                    cellDate = flxRanges.Rows(e.RowIndex).Cells(e.ColumnIndex - 1)
-                    pnlCalendar.Left = flxRanges.Rows(e.RowIndex).Cells(e.ColumnIndex).ContentBounds.Left
-                    pnlCalendar.Top = flxRanges.Rows(e.RowIndex).Cells(e.ColumnIndex).ContentBounds.Bottom
-                ElseIf flxRanges.Rows(e.RowIndex).Cells(e.ColumnIndex).Tag = 1 Then
+                    ' opens under the button image. No range box takes it then.
+                    cellDate = flxOptions.Rows(e.RowIndex).Cells(e.ColumnIndex - 1)
+                    txtDate = Nothing
+                    pnlCalendar.Left = flxOptions.Rows(e.RowIndex).Cells(e.ColumnIndex).ContentBounds.Left
+                    pnlCalendar.Top = flxOptions.Rows(e.RowIndex).Cells(e.ColumnIndex).ContentBounds.Bottom
+                ElseIf flxOptions.Rows(e.RowIndex).Cells(e.ColumnIndex).Tag = 1 Then
                 End If
             Case colLookup2.Index
         End Select
@@ -385,7 +386,11 @@ Partial Public Class frmReportsPro
 
     Private Sub cal_DateSelected(sender As Object, e As System.Windows.Forms.DateRangeEventArgs) Handles cal.DateSelected
         ' The MM/dd/yyyy format pads the month and day to two digits, so the ten characters fill
-        ' the 00/00/0000 mask.
+        ' the 00/00/0000 mask. Opened from a grid cell, the calendar writes to that cell.
+        If txtDate Is Nothing Then
+            cellDate.Value = Format$(cal.SelectionStart, "MM/dd/yyyy")
+            Exit Sub
+        End If
         txtDate.Text = Format$(cal.SelectionStart, "MM/dd/yyyy").ToString
         txtDate.Focus()
         txtDate.SelectAll()
@@ -396,21 +401,21 @@ Partial Public Class frmReportsPro
         pnlCalendar.Left = -1333
     End Sub
 
-    Private Sub flxRanges_GotFocus(sender As Object, e As EventArgs) Handles flxRanges.GotFocus
+    Private Sub flxRanges_GotFocus(sender As Object, e As EventArgs) Handles flxOptions.GotFocus
         
         pnlCalendar.Left = -1333
     End Sub
 
-    Private Sub flxRanges_KeyPress(sender As Object, e As KeyPressEventArgs) Handles flxRanges.KeyPress
+    Private Sub flxRanges_KeyPress(sender As Object, e As KeyPressEventArgs) Handles flxOptions.KeyPress
         Dim strKeys As String
         strKeys = vbTab
         ' Only Tab is handled. It moves to column 1 of the next row and wraps from the last row
         ' back to the first.
         If InStr(strKeys, e.KeyChar) = 1 Then
-            If flxRanges.CurrentRow.Index = flxRanges.Rows.Count - 1 Then
-                flxRanges.CurrentCell = flxRanges.Rows(0).Cells(1)
+            If flxOptions.CurrentRow.Index = flxOptions.Rows.Count - 1 Then
+                flxOptions.CurrentCell = flxOptions.Rows(0).Cells(1)
             Else
-                flxRanges.CurrentCell = flxRanges.Rows(flxRanges.CurrentRow.Index + 1).Cells(1)
+                flxOptions.CurrentCell = flxOptions.Rows(flxOptions.CurrentRow.Index + 1).Cells(1)
             End If
         End If
     End Sub
@@ -507,8 +512,7 @@ Partial Public Class frmReportsPro
     Private Sub cboPractice_SelectedIndexChanged(sender As System.Object, e As System.EventArgs) Handles cboPractice.SelectedIndexChanged
         If lstPractices.CheckedItems.Count > 0 Or cboPractice.SelectedIndex > -1 Then
             If cboReport.SelectedIndex > -1 Then
-                ' This check covers only a null report file, not its length.
-                If Not IsDBNull(tblReports.Rows(cboReport.SelectedIndex).Item("Report_File_Data")) Then
+                If ReportFileUsable() Then
                     cmdPreview.Enabled = True
                     cmdPrint.Enabled = True
                 Else
@@ -526,9 +530,19 @@ Partial Public Class frmReportsPro
     End Sub
 
     
+    ''' <summary>
+    ''' True when the chosen report's stored file is longer than 5 bytes, the rule for preview and
+    ''' print.
+    ''' </summary>
+    Private Function ReportFileUsable() As Boolean
+        If cboReport.SelectedIndex < 0 OrElse IsDBNull(tblReports.Rows(cboReport.SelectedIndex).Item("Report_File_Data")) Then Return False
+        Return CType(tblReports.Rows(cboReport.SelectedIndex).Item("Report_File_Data"), Byte()).Length > 5
+    End Function
+
     Private Sub lstPractices_ItemCheck(sender As Object, e As System.Windows.Forms.ItemCheckEventArgs) Handles lstPractices.ItemCheck
-        ' CheckedItems does not hold this change yet, so it is counted from the event.
-        If lstPractices.CheckedItems.Count + If(e.NewValue = CheckState.Checked, 1, 0) - If(e.CurrentValue = CheckState.Checked, 1, 0) > 0 Or cboPractice.SelectedIndex > -1 Then
+        ' CheckedItems does not hold this change yet, so it is counted from the event. As on report
+        ' selection, a usable report file is needed too.
+        If (lstPractices.CheckedItems.Count + If(e.NewValue = CheckState.Checked, 1, 0) - If(e.CurrentValue = CheckState.Checked, 1, 0) > 0 Or cboPractice.SelectedIndex > -1) AndAlso ReportFileUsable() Then
             cmdPreview.Enabled = True
             cmdPrint.Enabled = True
         Else
@@ -630,8 +644,8 @@ Partial Public Class frmReportsPro
     End Sub
 
     Private Sub cmdCSV_Click(sender As Object, e As EventArgs) Handles cmdCSV.Click
-        cdlSaveCSVAs.ShowDialog()
-        If cdlSaveCSVAs.FileName <> "" Then
+        ' A cancelled dialog keeps the last file name, so only OK runs the export.
+        If cdlSaveCSVAs.ShowDialog() = DialogResult.OK AndAlso cdlSaveCSVAs.FileName <> "" Then
             RunReport("CSV", cdlSaveCSVAs.FileName)
         End If
     End Sub

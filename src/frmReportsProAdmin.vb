@@ -73,7 +73,7 @@ Partial Public Class frmReportsProAdmin
         End Try
 
         ' One batch copies the options, ranges and views first and the report row last, all from
-        ' the same @OldID.
+        ' the same @OldID, in one transaction, so a failure leaves no part of the copy.
         Sql = "INSERT INTO [CUSTOM_REPORT_OPTIONS] " _
         & "([REPORTID],[OPTION_LABEL],[OPTION_TYPE],[OPTION_PARAMETER],[OPTION_FIELD]) " _
         & "SELECT @NewID as RPT_ID," _
@@ -123,7 +123,7 @@ Partial Public Class frmReportsProAdmin
         & "[Report_Password] FROM [CUSTOM_REPORTS] " _
         & "WHERE REPORTID= @OldID;"
 
-        Dim SQLCMD2 As New SqlClient.SqlCommand(Sql, cnSQL)
+        Dim SQLCMD2 As New SqlClient.SqlCommand(Sql, cnSQL, cnSQL.BeginTransaction())
         SQLCMD2.Parameters.AddWithValue("@NewID", SaveAs)
         SQLCMD2.Parameters.AddWithValue("@OldID", txtReportID.Text)
         ' The copy gets the same file, SQL, output and password, and only the name changes, e.g.
@@ -132,7 +132,9 @@ Partial Public Class frmReportsProAdmin
 
         Try
             SQLCMD2.ExecuteNonQuery()
+            SQLCMD2.Transaction.Commit()
         Catch ex As Exception
+            SQLCMD2.Transaction.Rollback()
             MsgBox(ex.Message)
             Exit Sub
         Finally
@@ -196,9 +198,10 @@ Partial Public Class frmReportsProAdmin
     End Sub
     Private Sub cmdCopyQuery_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdCopyQuery.Click
 
-        ' With an empty query box SetText throws, after Clear has already emptied the clipboard.
+        ' The clipboard is cleared first, so an empty query box leaves it empty (SetText refuses
+        ' empty text).
         My.Computer.Clipboard.Clear()
-        My.Computer.Clipboard.SetText(txtSQL.Text)
+        If txtSQL.Text <> "" Then My.Computer.Clipboard.SetText(txtSQL.Text)
     End Sub
     Private Sub cmdDeleteCrystal_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdDeleteCrystal.Click
         ' OkCancel (1) plus AbortRetryIgnore (2) add up to YesNoCancel (3), which is why the

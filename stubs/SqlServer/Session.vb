@@ -1,5 +1,6 @@
 ' Stand-in for SQL Server, used because none can run on these machines: one client connection.
-' Answers PRELOGIN, LOGIN7, SQL batches, sp_executesql RPCs and attention; results are sent as
+' Answers PRELOGIN, LOGIN7, SQL batches, sp_executesql RPCs, transaction requests and attention;
+' data that does not fit its column is refused, as SQL Server refuses it. Results are sent as
 ' INTN / FLTN / DECIMALN / DATETIMN / NVARCHAR(MAX) / VARBINARY(MAX) columns.
 Imports System.Globalization
 Imports System.Net.Sockets
@@ -34,6 +35,7 @@ Friend Class Session
                         Dim hl = BitConverter.ToInt32(msg, 0)
                         Execute(Encoding.Unicode.GetString(msg, hl, msg.Length - hl), Nothing, w, False)
                     Case 3 : Rpc(msg, w)
+                    Case 14 : Transaction(msg, w)
                     Case 6 : w.Done(&HFD, &H20, 0, 0) ' attention: acknowledged, nothing to cancel
                     Case Else : w.Error(50000, $"TDS packet type {type} is not supported by the stand-in", 16) : w.Done(&HFD, 2, 0, 0)
                 End Select
@@ -54,7 +56,7 @@ Friend Class Session
         Try
             db = New MySqlConnection(ConnStr)
             db.Open()
-            Using cmd As New MySqlCommand("SET SESSION sql_mode='MSSQL'", db)
+            Using cmd As New MySqlCommand("SET SESSION sql_mode='MSSQL,STRICT_ALL_TABLES'", db)
                 cmd.ExecuteNonQuery()
             End Using
             db.ChangeDatabase(dbName)
@@ -76,6 +78,29 @@ Friend Class Session
     Private Sub ResetSession(w As TdsWriter)
         If curDb <> loginDb Then db.ChangeDatabase(loginDb) : w.EnvChange(1, loginDb, curDb) : curDb = loginDb
         w.B(&HE3) : w.U16(3) : w.B(18) : w.B(0) : w.B(0)
+    End Sub
+
+    ' Transaction manager request, what SqlConnection.BeginTransaction and SqlTransaction.Commit and
+    ' Rollback send: begin (5), commit (7) or rollback (8) on MariaDB, answered with the ENVCHANGE
+    ' (8, 9 or 10) that carries the one transaction's descriptor.
+    Private Sub Transaction(msg As Byte(), w As TdsWriter)
+        Dim request = BitConverter.ToUInt16(msg, BitConverter.ToInt32(msg, 0))
+        Dim descriptor = BitConverter.GetBytes(1L)
+        Try
+            If request <> 5 AndAlso request <> 7 AndAlso request <> 8 Then Throw New NotSupportedException($"Transaction request {request} is not supported by the stand-in")
+            Using cmd As New MySqlCommand(If(request = 5, "START TRANSACTION", If(request = 7, "COMMIT", "ROLLBACK")), db)
+                cmd.ExecuteNonQuery()
+            End Using
+        Catch ex As Exception When TypeOf ex IsNot IO.IOException
+            w.Error(50000, ex.Message, 16) : w.Done(&HFD, 2, 0, 0)
+            Return
+        End Try
+        If request = 5 Then
+            w.EnvBytes(8, descriptor)
+        Else ' the descriptor as the old value
+            w.B(&HE3) : w.U16(3 + descriptor.Length) : w.B(If(request = 7, 9, 10)) : w.B(0) : w.B(descriptor.Length) : w.Bytes(descriptor)
+        End If
+        w.Done(&HFD, 0, 0, 0)
     End Sub
 
     ' RPC: only sp_executesql (proc id 10 or by name) - what SqlCommand sends when it has parameters.

@@ -121,6 +121,10 @@ Namespace Tests
             Admin(0, Sub(adm)
                 Click(adm, "cmdCopyQuery_Click")
                 Assert.Equal(ChargesSQL, Clipboard.GetText)
+                ' An empty query box empties the clipboard.
+                adm.txtSQL.Text = ""
+                Click(adm, "cmdCopyQuery_Click")
+                Assert.False(Clipboard.ContainsText)
             End Sub)
         End Sub
 
@@ -147,6 +151,18 @@ Namespace Tests
             Assert.Equal("Copy of Charges", Sql("SELECT Report_Name FROM [ReportsPro].[dbo].[CUSTOM_REPORTS] WHERE REPORTID = 'CHG2' AND Report_File_Data IS NOT NULL"))
             Assert.Equal(3, CInt(Sql("SELECT COUNT(*) FROM [ReportsPro].[dbo].[CUSTOM_REPORT_RANGES] WHERE REPORTID = 'CHG2'")))
             Assert.Contains("Copy of Charges", frm.cboReport.Items.Cast(Of String))
+        End Sub
+
+        <Fact>
+        Public Sub SaveAs_CopiesNothingWhenTheReportRowFails()
+            Admin(0, Sub(adm)
+                ' "Copy of " makes the name longer than its column.
+                adm.txtReportName.Text = New String("N"c, 250)
+                Answers.Enqueue("chg2")
+                Click(adm, "cmdSaveAs_Click")
+            End Sub)
+            Assert.Contains("Report_Name", Messages.Single)
+            Assert.Equal(0, CInt(Sql("SELECT COUNT(*) FROM [ReportsPro].[dbo].[CUSTOM_REPORT_RANGES] WHERE REPORTID = 'CHG2'")))
         End Sub
 
         <Fact>
@@ -192,9 +208,12 @@ Namespace Tests
             Admin(0, Sub(adm)
                 ' The range dialog hands a range's key on through the same global.
                 Dialog(Sub() Click(adm, "cmdInsertRow_Click"), Sub() Click(frmAddEditReportRanges, "cmdCancel_Click"))
+                ' A .ssq left by an earlier export is replaced, not added to.
+                File.WriteAllText(Path.Combine(Directory.CreateDirectory(Path.Combine(Path.GetTempPath, "rp-export")).FullName, "CHARGES.ssq"), "STALE")
                 Dim entries = Export(adm, "CHARGES", "NOFILE")
                 Assert.Equal({"CHARGES.rpt", "CHARGES.ssq", "NOFILE.ssq"}, entries.Keys.OrderBy(Function(k) k))
                 Assert.StartsWith("@PracticeName" & vbLf & "@FromDate" & vbLf, entries("CHARGES.rpt"))
+                Assert.StartsWith("INSERT INTO [CUSTOM_REPORT_RANGES]", entries("CHARGES.ssq"))
                 Assert.Equal({"2 reports have been successfully exported"}, Messages)
             End Sub)
             Assert.Equal({"Reports.rptpro"}, Directory.GetFiles(Path.Combine(Path.GetTempPath, "rp-export")).Select(Function(f) Path.GetFileName(f)))
@@ -230,8 +249,10 @@ Namespace Tests
         <Fact>
         Public Sub Ssq_HoldsTheRangesViewsAndReport()
             Admin(2, Sub(adm)
+                ' NULLs stay NULL, in text and number columns alike.
+                Sql("UPDATE [ReportsPro].[dbo].[CUSTOM_REPORT_RANGES] SET [RANGE_FORMULA] = NULL, [RANGE_ORDER] = NULL WHERE REPORTID = 'BIGAETNA'")
                 Assert.Equal(("INSERT INTO [CUSTOM_REPORT_RANGES] ([REPORTID], [RANGE_LABEL], [RANGE_TYPE], [LOOKUP_SQL], [RANGE_FIELD], [RANGE_FORMULA], [LEFT_PARAMETER], [RIGHT_PARAMETER], [LEFT_VARIABLE], [RIGHT_VARIABLE], [RANGE_ORDER]) " &
-                    "VALUES ('BIGAETNA', 'Amount', 0, '', '', '', '@MinAmount', '@MaxAmount', '@MINAMT', '@MAXAMT', -1); ~" &
+                    "VALUES ('BIGAETNA', 'Amount', 0, '', '', NULL, '@MinAmount', '@MaxAmount', '@MINAMT', '@MAXAMT', NULL); ~" &
                     "INSERT INTO [CUSTOM_REPORT_VIEWS] ([REPORTID],[VIEW_INSTRUCTIONS],[VIEW_NAME], [VIEW_ORDER]) VALUES ('BIGAETNA', @ViewSQL0,'BIG_CHARGES', 1); ~" &
                     "@ViewSQL0=CREATE VIEW BIG_CHARGES AS SELECT * FROM CHARGES WHERE AMOUNT > 100~" &
                     "INSERT INTO [CUSTOM_REPORT_VIEWS] ([REPORTID],[VIEW_INSTRUCTIONS],[VIEW_NAME], [VIEW_ORDER]) VALUES ('BIGAETNA', @ViewSQL1,'BIG_AET', 2); ~" &

@@ -75,6 +75,35 @@ Namespace Tests
             frm.cboPractice.SelectedIndex = 0
             Assert.True(frm.cmdExcel.Enabled)
             Assert.False(frm.cmdPreview.Enabled)
+
+            ' Checking a practice for a multi-practice report without a file leaves them off too.
+            CloseAll()
+            Sql("UPDATE [ReportsPro].[dbo].[CUSTOM_REPORTS] SET [Report_File_Data] = NULL WHERE REPORTID = 'ALLCHARGES'")
+            frm = StartMain()
+            frm.cboReport.SelectedIndex = 1
+            frm.lstPractices.SetItemChecked(0, True)
+            Assert.False(frm.cmdPreview.Enabled Or frm.cmdPrint.Enabled)
+        End Sub
+
+        <Fact>
+        Public Sub Options_FillTheirGridOnceAndACalendarCellTakesThePick()
+            Reports()
+            Sql("INSERT INTO [ReportsPro].[dbo].[CUSTOM_REPORT_OPTIONS] ([REPORTID],[OPTION_LABEL],[OPTION_TYPE],[OPTION_PARAMETER],[OPTION_FIELD]) VALUES ('CHARGES', 'Posted', 2, '@Posted', '')")
+            Dim frm As frmReportsPro = StartMain()
+            frm.cboReport.SelectedIndex = 1
+            frm.cboReport.SelectedIndex = 0
+            Assert.Equal({frm.tabOptions, frm.tabRanges}, frm.tabsReportsPro.TabPages.Cast(Of TabPage))
+            ' A spacer row, then the option.
+            Assert.Equal(2, frm.flxOptions.Rows.Count)
+            Assert.Equal("Posted", frm.flxOptions.Rows(1).Cells(frm.colSpace1.Index).Value)
+            ' A range's calendar was opened first; the option's calendar cell takes the next pick.
+            ClickRange(frm, "cmdDL1")
+            Invoke(frm.flxOptions, "OnCellContentClick", New DataGridViewCellEventArgs(frm.colLookup1.Index, 1))
+            frm.cal.SetDate(#4/1/2024#)
+            Invoke(frm, "cal_DateSelected", frm.cal, New DateRangeEventArgs(#4/1/2024#, #4/1/2024#))
+            Assert.Equal("04/01/2024", frm.flxOptions.Rows(1).Cells(frm.colLeft.Index).Value)
+            Assert.False(IsReallyDate(Range(frm, "txtDL1").Text))
+            Assert.Empty(Messages)
         End Sub
 
         <Fact>
@@ -219,6 +248,11 @@ Namespace Tests
             sheet = ReadXls(sFile)
             Assert.Equal(9, sheet.LastRowNum)
             Assert.Equal("S103", sheet.GetRow(9).GetCell(0).StringCellValue)
+            ' Cancelling the next save writes nothing.
+            File.Delete(sFile)
+            Answers.Enqueue("Cancel")
+            Click(frm, "cmdExcel_Click")
+            Assert.False(File.Exists(sFile))
         End Sub
 
         Private Function ReadXls(sFile As String) As NPOI.SS.UserModel.ISheet
@@ -247,6 +281,10 @@ Namespace Tests
             lines = File.ReadAllLines(sFile)
             Assert.Equal("PATIENT_CODE,INSURANCE_CODE,SERVICE_DATE,AMOUNT", lines(0))
             Assert.Equal(10, lines.Length)
+            File.Delete(sFile)
+            Answers.Enqueue("Cancel")
+            Click(frm, "cmdCSV_Click")
+            Assert.False(File.Exists(sFile))
         End Sub
     End Class
 End Namespace

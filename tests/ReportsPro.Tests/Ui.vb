@@ -11,7 +11,7 @@ Namespace Tests
         Public Messages As New List(Of String)
         ''' <summary>
         ''' Answers for the next boxes: a DialogResult name for a message box, the text for an
-        ''' input box, the file name for a file dialog. With none queued, OK.
+        ''' input box, the file name (or Cancel) for a file dialog. With none queued, OK.
         ''' </summary>
         Public Answers As New Queue(Of String)
         Private WithEvents tmrAnswer As Timer
@@ -28,8 +28,12 @@ Namespace Tests
                         ' Mono's FileDialog turns a close by anything but its own button into Cancel.
                         Dim dlg As FileDialog = CType(Field(frm, "owner"), FileDialog)
                         GetType(FileDialog).GetField("disable_form_closed_event", BindingFlags.NonPublic Or BindingFlags.Instance).SetValue(dlg, True)
-                        dlg.FileName = sAnswer
-                        frm.DialogResult = DialogResult.OK
+                        If sAnswer = "Cancel" Then
+                            frm.DialogResult = DialogResult.Cancel
+                        Else
+                            dlg.FileName = sAnswer
+                            frm.DialogResult = DialogResult.OK
+                        End If
                     Case "Form"
                         ' Microsoft.VisualBasic's InputBox.
                         frm.Controls.OfType(Of TextBox).First.Text = sAnswer
