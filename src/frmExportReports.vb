@@ -71,6 +71,7 @@ Public Class frmExportReports
                             End Using
                         Catch ex As Exception
                             MsgBox(ex.ToString, vbExclamation, "Error on line " & Err.Erl)
+                            filesToZip.ForEach(AddressOf File.Delete)
                             Exit Sub
                         End Try
                     End Using
@@ -139,9 +140,10 @@ Public Class frmExportReports
                                 End While
                             End Using
                         Catch ex As Exception
-                            ' Leaving here keeps any .ssq or .rpt files already written and saves
-                            ' no archive.
+                            ' Leaving here deletes any .ssq or .rpt files already written and
+                            ' saves no archive.
                             MsgBox(ex.Message)
+                            filesToZip.ForEach(AddressOf File.Delete)
                             Exit Sub
                         End Try
                     End Using
@@ -177,6 +179,7 @@ Public Class frmExportReports
                             End Using
                         Catch ex As Exception
                             MsgBox(ex.Message)
+                            filesToZip.ForEach(AddressOf File.Delete)
                             Exit Sub
                         End Try
                     End Using
@@ -203,6 +206,7 @@ Public Class frmExportReports
                             End Using
                         Catch ex As Exception
                             MsgBox(ex.Message)
+                            filesToZip.ForEach(AddressOf File.Delete)
                             Exit Sub
                         End Try
                     End Using

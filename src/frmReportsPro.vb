@@ -331,14 +331,15 @@ Partial Public Class frmReportsPro
     
     Private Sub ResetUserInterface()
         flxOptions.Rows.Clear()
-        ' Handlers are detached before the controls are cleared, because Clear removes the
-        ' controls without disposing them.
-        For Each ctlItem As Control In tabRanges.Controls
+        ' Handlers are detached and the controls, all but the calendar panel, disposed before the
+        ' tab is cleared, because Clear removes the controls without disposing them.
+        For Each ctlItem As Control In tabRanges.Controls.Cast(Of Control).ToArray
             If ctlItem.Name.StartsWith("cmd") Then
                 RemoveHandler ctlItem.Click, AddressOf RangeButtonClicked
             ElseIf ctlItem.Name.StartsWith("txtTR") Then
                 RemoveHandler ctlItem.GotFocus, AddressOf RightTextBoxGotFocus
             End If
+            If ctlItem IsNot pnlCalendar Then ctlItem.Dispose()
         Next
         tabRanges.Controls.Clear()
         ' Clearing the tab also removes the calendar panel, so it is added back for the next

@@ -1,5 +1,8 @@
 Imports System.IO
 Public Class frmRptViewer
+    ' Kept open while the viewer shows it, and closed with the form, which releases its print job
+    ' and temp files.
+    Private crd As New CrystalDecisions.CrystalReports.Engine.ReportDocument
 
     ''' <summary>
     ''' The report is loaded from the timer so the form and its loading message can appear before
@@ -31,8 +34,6 @@ Public Class frmRptViewer
             Me.Close()
             Exit Sub
         End If
-
-        Dim crd As New CrystalDecisions.CrystalReports.Engine.ReportDocument
 
         Try
             crd.Load(gloRptFileName)
@@ -113,5 +114,9 @@ Public Class frmRptViewer
 
         End Try
 
+    End Sub
+
+    Private Sub frmRptViewer_FormClosed(ByVal sender As System.Object, ByVal e As System.Windows.Forms.FormClosedEventArgs) Handles MyBase.FormClosed
+        crd.Close()
     End Sub
 End Class

@@ -81,6 +81,13 @@ Namespace CrystalDecisions.CrystalReports.Engine
             File.WriteAllText(fileName, ToText())
         End Sub
 
+        ''' <summary>Releases the loaded report: its file name, data and parameters.</summary>
+        Public Sub Close()
+            mFileName = ""
+            mDataSource = Nothing
+            mParameterFields.Clear()
+        End Sub
+
         ''' <summary>The report as text: parameters, then the first table's columns and rows.</summary>
         Friend Function ToText() As String
             Dim sb As New StringBuilder
