@@ -98,7 +98,7 @@ Friend Class Session
         If request = 5 Then
             w.EnvBytes(8, descriptor)
         Else ' the descriptor as the old value
-            w.B(&HE3) : w.U16(3 + descriptor.Length) : w.B(If(request = 7, 9, 10)) : w.B(0) : w.B(descriptor.Length) : w.Bytes(descriptor)
+            w.EnvBytes(If(request = 7, 9, 10), {}, descriptor)
         End If
         w.Done(&HFD, 0, 0, 0)
     End Sub

@@ -78,8 +78,9 @@ Friend Class TdsWriter
         B(&HE3) : U16(3 + 2 * (newVal.Length + oldVal.Length)) : B(type) : BVarChar(newVal) : BVarChar(oldVal)
     End Sub
 
-    Sub EnvBytes(type As Integer, newVal As Byte())
-        B(&HE3) : U16(3 + newVal.Length) : B(type) : B(newVal.Length) : Bytes(newVal) : B(0)
+    Sub EnvBytes(type As Integer, newVal As Byte(), Optional oldVal As Byte() = Nothing)
+        If oldVal Is Nothing Then oldVal = {}
+        B(&HE3) : U16(3 + newVal.Length + oldVal.Length) : B(type) : B(newVal.Length) : Bytes(newVal) : B(oldVal.Length) : Bytes(oldVal)
     End Sub
 
     Sub [Error](number As Integer, msg As String, cls As Integer)
