@@ -1,5 +1,5 @@
 ' Replacement for ExcelLibrary.SpreadSheet (ExcelLibrary is not served by any package registry):
-' only the Workbook, Worksheet and Cell members src/frmReportsPro.3.vb uses. Save writes a real
+' only the Workbook, Worksheet and Cell members src/frmReportsPro.Export.vb uses. Save writes a real
 ' .xls (BIFF8) file through NPOI's HSSFWorkbook: strings stay text cells, numbers stay numeric
 ' cells, dates are date cells carrying the format the caller gives.
 Imports System.Collections.Generic

@@ -12,7 +12,7 @@ Friend Module Translate
     Public ReadOnly CreateDbRx As New Regex("^(?:\s|--[^\n]*\n)*CREATE\s+DATABASE\s+(?:IF\s+NOT\s+EXISTS\s+)?(`(?:[^`]|``)*`|\w+)", Opt)
 
     Private ReadOnly Rules As (Rx As Regex, Rep As String)() = {
-        (New Regex("IF\s+EXISTS\s*\(\s*SELECT\s+\*\s+FROM\s+sys\.views\s+WHERE\s+name\s*=\s*\x01\d+\x01\s*\)\s*DROP\s+VIEW\b", Opt), "DROP VIEW IF EXISTS"),  ' RunReport helper views (frmReportsPro.2.vb)
+        (New Regex("IF\s+EXISTS\s*\(\s*SELECT\s+\*\s+FROM\s+sys\.views\s+WHERE\s+name\s*=\s*\x01\d+\x01\s*\)\s*DROP\s+VIEW\b", Opt), "DROP VIEW IF EXISTS"),  ' RunReport helper views (frmReportsPro.RunReport.vb)
         (New Regex("(?<=[\w`])\s*\.\s*(?:`dbo`|dbo)\s*\.\s*", Opt), "."),  ' db.dbo.table: IntegratePracticeToSQL, frmSettings, frmFiltersAndOptions, multi-practice reports
         (New Regex("(?<![\w`.])(?:`dbo`|dbo)\s*\.\s*", Opt), ""),  ' dbo.table / [dbo].[table]: schema script
         (New Regex("\bsys\s*\.\s*databases\b", Opt), "(SELECT COALESCE(c.name, s.SCHEMA_NAME) AS name FROM information_schema.SCHEMATA s LEFT JOIN master.dbcase c ON c.name = s.SCHEMA_NAME WHERE s.SCHEMA_NAME NOT IN ('information_schema','mysql','performance_schema','sys')) AS sysdb"),  ' practice/database list at program start
@@ -34,7 +34,7 @@ Friend Module Translate
                     j += If(sql(j) = "'"c, 2, 1)
                 End While
                 Dim lit = sql.Substring(i, Math.Min(j + 1, sql.Length) - i)
-                ' 'MM/DD/YYYY' date literals from BuildWhereClause/ReplaceVariables (frmReportsPro.3.vb/.2.vb)
+                ' 'MM/DD/YYYY' date literals from BuildWhereClause/ReplaceVariables (frmReportsPro.Export.vb/.RunReport.vb)
                 Dim m = UsDate.Match(lit.Trim("'"c))
                 If m.Success Then lit = $"'{m.Groups(3).Value}-{m.Groups(1).Value.PadLeft(2, "0"c)}-{m.Groups(2).Value.PadLeft(2, "0"c)}'"
                 sb.Append(ChrW(1)).Append(lits.Count).Append(ChrW(1))
