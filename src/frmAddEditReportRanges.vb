@@ -27,8 +27,8 @@ Public Class frmAddEditReportRanges
         ' Starting from a clean state also empties the table list, so it can be refilled from the
         ' admin form just below.
         ClearFields(True)
-        For Each rowIn As String In frmReportsProAdmin.cboTablesReferenced.Items
-            cboTables.Items.Add(rowIn)
+        For Each sTableName As String In frmReportsProAdmin.cboTablesReferenced.Items
+            cboTables.Items.Add(sTableName)
         Next
 
         If gloFormLoadModifier <> "" Then

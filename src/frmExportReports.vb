@@ -23,7 +23,7 @@ Public Class frmExportReports
         Dim b() As Byte
         Dim X As Integer
         Dim sRptFileName As String
-        Dim picPath As String = ""
+        Dim sExportPath As String = ""
         Dim FilePath As String
         Dim SqlStr, SSQInsert As String
         Dim multiPractice, Output, DontClean, rptOrder, vX As Integer
@@ -48,13 +48,13 @@ Public Class frmExportReports
                 .Title = "Specify a file name for this report export"
             End If
             If .ShowDialog() = Windows.Forms.DialogResult.OK Then
-                picPath = cdlSave.FileName
+                sExportPath = cdlSave.FileName
 
                 ' Keeps the trailing backslash, so a file name can be appended directly.
-                FilePath = picPath.Substring(0, picPath.LastIndexOf("\") + 1)
+                FilePath = sExportPath.Substring(0, sExportPath.LastIndexOf("\") + 1)
                 Dim filesToZip As New List(Of String)
                 Dim fileToZip As String
-                Dim sFilter As String = ""
+                Dim sColumns As String = ""
                 For X = 0 To lstReports.CheckedItems.Count - 1
                     sRptFileName = ""
                     SqlStr = ""
@@ -77,7 +77,7 @@ Public Class frmExportReports
                     End Using
                     If dtResults.Rows.Count > 0 And dtResults.Columns.Count > 0 Then
                         For i = 0 To dtResults.Rows.Count - 1
-                            sFilter = ""
+                            sColumns = ""
                             SSQInsert = ""
                             ' Both lists grow in the same branches, so column names and values
                             ' stay aligned. Columns of any unlisted type, and UID, are left out of
@@ -91,14 +91,14 @@ Public Class frmExportReports
                                         ' invariant forms (dates as yyyy-MM-ddTHH:mm:ss), which read
                                         ' the same under any regional settings.
                                         Case "System.String", "System.DateTime"
-                                            sFilter = sFilter & ", [" & dtResults.Columns(c).ColumnName & "]"
+                                            sColumns = sColumns & ", [" & dtResults.Columns(c).ColumnName & "]"
                                             If IsDBNull(dtResults.Rows(i).Item(c)) Then
                                                 SSQInsert = SSQInsert & ", NULL"
                                             Else
                                                 SSQInsert = SSQInsert & ", '" & If(TypeOf dtResults.Rows(i).Item(c) Is Date, CDate(dtResults.Rows(i).Item(c)).ToString("s"), dtResults.Rows(i).Item(c).ToString).Replace("'", "''") & "'"
                                             End If
                                         Case "System.Decimal", "System.Byte", "System.Int32", "System.Single"
-                                            sFilter = sFilter & ", [" & dtResults.Columns(c).ColumnName & "]"
+                                            sColumns = sColumns & ", [" & dtResults.Columns(c).ColumnName & "]"
                                             If IsDBNull(dtResults.Rows(i).Item(c)) Then
                                                 SSQInsert = SSQInsert & ", NULL"
                                             Else
@@ -109,8 +109,8 @@ Public Class frmExportReports
                             Next
                             ' Each list starts with ", ", which Substring(2) strips. A row with no
                             ' usable column produces no statement.
-                            If sFilter.Length > 2 Then
-                                SqlStr = SqlStr & "INSERT INTO [CUSTOM_REPORT_RANGES] (" & sFilter.Substring(2) & ") "
+                            If sColumns.Length > 2 Then
+                                SqlStr = SqlStr & "INSERT INTO [CUSTOM_REPORT_RANGES] (" & sColumns.Substring(2) & ") "
                                 ' Chr(30) ends every statement and every placeholder assignment.
                                 ' The semicolons are part of the SQL text.
                                 SqlStr = SqlStr & "VALUES (" & SSQInsert.Substring(2) & "); " & Chr(30)
@@ -184,7 +184,7 @@ Public Class frmExportReports
                         End Try
                     End Using
 
-                    FilePath = picPath.Substring(0, picPath.LastIndexOf("\") + 1)
+                    FilePath = sExportPath.Substring(0, sExportPath.LastIndexOf("\") + 1)
                     sFile = FilePath & lstReports.CheckedItems.Item(X).ToString & ".ssq"
                     ' False replaces any file of this name, such as one left by an earlier export.
                     Dim sw As New StreamWriter(sFile, False)
@@ -232,7 +232,7 @@ Public Class frmExportReports
                         ' An empty directory path places every file at the archive root.
                         zip.AddFiles(filesToZip, "")
 
-                        zip.Save(picPath)
+                        zip.Save(sExportPath)
                     End Using
                     ' Runs only after the archive is saved, so the loose copies exist only while
                     ' zipping.

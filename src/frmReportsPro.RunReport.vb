@@ -14,8 +14,8 @@ Partial Public Class frmReportsPro
         Dim sSQLStatement As String = ""
         Dim strFileName As String = ""
         Dim sWhereClause As String = ""
-        Dim strDateEnd As String = ""
-        Dim strDateStart As String = ""
+        Dim strRangeEnd As String = ""
+        Dim strRangeStart As String = ""
         Dim dtOriginalTable As DataTable = New DataTable("Table")
         Dim dtNewTable As DataTable = New DataTable("Table2")
         Dim rsSchema As DataTable
@@ -155,7 +155,7 @@ Partial Public Class frmReportsPro
         End If
 
         Dim ctl As Control
-        Dim dt As Control, dtr As Control
+        Dim ctlLabel As Control, ctlRight As Control
         Dim l As Integer
         'Define the variable array globally
         ReDim gloRptParameters(0)
@@ -175,37 +175,37 @@ Partial Public Class frmReportsPro
                     If ctl.Name.StartsWith("txtDL") Or ctl.Name.StartsWith("txtTL") Or ctl.Name.StartsWith("txVDL") Or ctl.Name.StartsWith("txVTL") Then
                         'the control IS a textbox for a range. Now check to see what type. Start by finding
                         'out what kind of range we are working with.
-                        dt = tabRanges.Controls("lblRange" & ctl.Name.Substring(5))
+                        ctlLabel = tabRanges.Controls("lblRange" & ctl.Name.Substring(5))
                         ' Names follow a four-character prefix, then L or R, then a suffix. For
                         ' txtDL3 the label is lblRange3 and the end box is txtDR3. The label's Tag
                         ' describes the range; an empty Tag means no range is applied.
-                        If dt.Tag.ToString <> "" Then
+                        If ctlLabel.Tag.ToString <> "" Then
                             'Produce a start and end range. 
-                            dtr = tabRanges.Controls(ctl.Name.Substring(0, 4) & "R" & ctl.Name.Substring(5))
+                            ctlRight = tabRanges.Controls(ctl.Name.Substring(0, 4) & "R" & ctl.Name.Substring(5))
                             ' txtD and txVD are date ranges, txtT are text ranges (quoted by
                             ' BuildWhereClause) and txVT are numeric ranges (put in the SQL as they
                             ' are). An invalid or blank date or number becomes "", leaving that end
                             ' open.
                             If ctl.Name.StartsWith("txtD") Or ctl.Name.StartsWith("txVD") Then
                                 ' IsDate checks if it's valid and also if text is blank.
-                                If IsDate(dtr.Text) Then strDateEnd = dtr.Text Else strDateEnd = ""
-                                If IsDate(ctl.Text) Then strDateStart = ctl.Text Else strDateStart = ""
+                                If IsDate(ctlRight.Text) Then strRangeEnd = ctlRight.Text Else strRangeEnd = ""
+                                If IsDate(ctl.Text) Then strRangeStart = ctl.Text Else strRangeStart = ""
                             ElseIf ctl.Name.StartsWith("txtT") Then
-                                strDateStart = ctl.Text.Trim
-                                strDateEnd = dtr.Text.Trim
+                                strRangeStart = ctl.Text.Trim
+                                strRangeEnd = ctlRight.Text.Trim
                             Else
-                                strDateStart = NumericOrBlank(ctl.Text)
-                                strDateEnd = NumericOrBlank(dtr.Text)
+                                strRangeStart = NumericOrBlank(ctl.Text)
+                                strRangeEnd = NumericOrBlank(ctlRight.Text)
                             End If
                             ' Names containing V (txVDL, txVTL) feed variable substitution. The
                             ' rest become WHERE conditions joined by "|", which InsertWhereClause2
                             ' splits on.
                             If ctl.Name.Contains("V") Then
-                                ' For example, "18" & Chr(30) & "65" & Chr(30) & dt.Tag. A blank
-                                ' start or end replaces its parameter with an empty string.
-                                listVariables.Add(strDateStart & Chr(30) & strDateEnd & Chr(30) & dt.Tag)
+                                ' For example, "18" & Chr(30) & "65" & Chr(30) & ctlLabel.Tag. A
+                                ' blank start or end replaces its parameter with an empty string.
+                                listVariables.Add(strRangeStart & Chr(30) & strRangeEnd & Chr(30) & ctlLabel.Tag)
                             Else
-                                sWhereClause &= BuildWhereClause(strDateStart, strDateEnd, CStr(dt.Tag)) & "|"
+                                sWhereClause &= BuildWhereClause(strRangeStart, strRangeEnd, CStr(ctlLabel.Tag)) & "|"
                             End If
                         End If
                     End If
@@ -451,18 +451,18 @@ Partial Public Class frmReportsPro
         'The goal is to find the appropriate variables in the source string and replace the @variable name with the actual value.
         Dim strStartValue As String, strEndValue As String, strStartParameter As String, strEndParameter As String
         ReplaceVariables = ""
-        Dim strTemp() As String = strOriginal.Split(Chr(30))
+        Dim strFields() As String = strOriginal.Split(Chr(30))
         strStartValue = "" : strEndValue = "" : strStartParameter = "" : strEndParameter = ""
 
         ' A usable entry has four Chr(30)-separated fields: start value, end value, then the start
         ' and end parameter names, which the label Tag must supply separated by Chr(30). With
         ' fewer fields the SQL is returned unchanged.
-        If UBound(strTemp) < 3 Then Return sSourceSQL 'something is not right
+        If UBound(strFields) < 3 Then Return sSourceSQL 'something is not right
 
-        strStartValue = strTemp(0).ToString.Trim
-        strEndValue = strTemp(1).ToString.Trim
-        strStartParameter = strTemp(2).ToString.Trim.ToUpper
-        strEndParameter = strTemp(3).ToString.Trim.ToUpper
+        strStartValue = strFields(0).ToString.Trim
+        strEndValue = strFields(1).ToString.Trim
+        strStartParameter = strFields(2).ToString.Trim.ToUpper
+        strEndParameter = strFields(3).ToString.Trim.ToUpper
 
         ' String.Replace is case-sensitive and replaces every occurrence. A parameter name that is
         ' the start of a longer name also rewrites that longer name.

@@ -51,7 +51,7 @@ Partial Public Class frmReportsPro
     Friend WithEvents cmdExcel As System.Windows.Forms.Button
    
     Private Sub cboReport_SelectedIndexChanged(sender As System.Object, e As System.EventArgs) Handles cboReport.SelectedIndexChanged
-        Dim mask1 As DataGridViewAdvancedBorderStyle = New DataGridViewAdvancedBorderStyle()
+        Dim objBorder As DataGridViewAdvancedBorderStyle = New DataGridViewAdvancedBorderStyle()
         Dim mask2 As DataGridViewAdvancedBorderStyle = New DataGridViewAdvancedBorderStyle()
         Dim drwNew As DataGridViewRow
         Dim bImage As Bitmap = New Bitmap(1, 1)
@@ -66,7 +66,7 @@ Partial Public Class frmReportsPro
         objStyle.ForeColor = Color.FromKnownColor(KnownColor.Control)
         objStyle.SelectionBackColor = Color.FromKnownColor(KnownColor.Control)
         objStyle.SelectionForeColor = Color.FromKnownColor(KnownColor.Control)
-        mask1.All = DataGridViewAdvancedCellBorderStyle.Single
+        objBorder.All = DataGridViewAdvancedCellBorderStyle.Single
         ' The screen is reset before the index check, so clearing the report selection also
         ' empties the tabs and disables the buttons.
         ResetUserInterface()
@@ -125,7 +125,7 @@ Partial Public Class frmReportsPro
                                     drwNew.Cells(colSpace1.Index).Value = dr.Item("OPTION_LABEL").ToString
                                     ' The lookup cell Tag records the range type: 0 means no
                                     ' button, 1 means lookup and 2 means calendar.
-                                    ' flxRanges_CellContentClick reads this Tag.
+                                    ' flxOptions_CellContentClick reads this Tag.
                                     Select Case dr.Item("OPTION_TYPE")
                                         Case 0
                                             drwNew.Cells(colLookup1.Index).Value = bImage
@@ -140,7 +140,7 @@ Partial Public Class frmReportsPro
                                             drwNew.Cells(colLookup1.Index).Tag = 1
                                             drwNew.Cells(colMiddle.Index).Value = "-"
                                             drwNew.Cells(colLookup2.Index).Value = My.Resources.Search
-                                            drwNew.Cells(colLookup2.Index).AdjustCellBorderStyle(mask1, mask1, True, True, True, True)
+                                            drwNew.Cells(colLookup2.Index).AdjustCellBorderStyle(objBorder, objBorder, True, True, True, True)
                                             drwNew.Cells(colLookup2.Index).Tag = 1
                                         Case 2
                                             drwNew.Cells(colLookup1.Index).Value = My.Resources.calendar
@@ -148,7 +148,7 @@ Partial Public Class frmReportsPro
                                             drwNew.Cells(colMiddle.Index).Value = "-"
                                             drwNew.Cells(colLookup2.Index).Value = My.Resources.calendar
                                             drwNew.Cells(colLookup2.Index).Tag = 2
-                                            drwNew.Cells(colLookup2.Index).AdjustCellBorderStyle(mask1, mask1, True, True, True, True)
+                                            drwNew.Cells(colLookup2.Index).AdjustCellBorderStyle(objBorder, objBorder, True, True, True, True)
                                     End Select
                                     drwNew.Height = 20
                                     flxOptions.Rows.AddRange(New DataGridViewRow() {drwNew})
@@ -162,10 +162,10 @@ Partial Public Class frmReportsPro
             End Using
             ' Range inputs are laid out in RANGE_ORDER, one row every 25 pixels, starting at top
             ' 20.
-            Using CommandOptions As SqlClient.SqlCommand = New SqlClient.SqlCommand("SELECT * FROM CUSTOM_REPORT_RANGES WHERE REPORTID=@ReportID ORDER BY RANGE_ORDER", cnSQL)
-                CommandOptions.Parameters.AddWithValue("@ReportID", tblReports.Rows(cboReport.SelectedIndex).Item("REPORTID").ToString)
+            Using CommandRanges As SqlClient.SqlCommand = New SqlClient.SqlCommand("SELECT * FROM CUSTOM_REPORT_RANGES WHERE REPORTID=@ReportID ORDER BY RANGE_ORDER", cnSQL)
+                CommandRanges.Parameters.AddWithValue("@ReportID", tblReports.Rows(cboReport.SelectedIndex).Item("REPORTID").ToString)
                 Try
-                    Using dr As SqlClient.SqlDataReader = CommandOptions.ExecuteReader
+                    Using dr As SqlClient.SqlDataReader = CommandRanges.ExecuteReader
                         If dr.HasRows Then
                             tabsReportsPro.TabPages.Add(tabRanges)
                             Dim iCtr As Integer
@@ -368,7 +368,7 @@ Partial Public Class frmReportsPro
         Next
     End Sub
 
-    Private Sub flxRanges_CellContentClick(sender As System.Object, e As System.Windows.Forms.DataGridViewCellEventArgs) Handles flxOptions.CellContentClick
+    Private Sub flxOptions_CellContentClick(sender As System.Object, e As System.Windows.Forms.DataGridViewCellEventArgs) Handles flxOptions.CellContentClick
         Select Case e.ColumnIndex
             Case colLookup1.Index
                 If flxOptions.Rows(e.RowIndex).Cells(e.ColumnIndex).Tag = 2 Then
@@ -402,12 +402,12 @@ Partial Public Class frmReportsPro
         pnlCalendar.Left = -1333
     End Sub
 
-    Private Sub flxRanges_GotFocus(sender As Object, e As EventArgs) Handles flxOptions.GotFocus
+    Private Sub flxOptions_GotFocus(sender As Object, e As EventArgs) Handles flxOptions.GotFocus
         
         pnlCalendar.Left = -1333
     End Sub
 
-    Private Sub flxRanges_KeyPress(sender As Object, e As KeyPressEventArgs) Handles flxOptions.KeyPress
+    Private Sub flxOptions_KeyPress(sender As Object, e As KeyPressEventArgs) Handles flxOptions.KeyPress
         Dim strKeys As String
         strKeys = vbTab
         ' Only Tab is handled. It moves to column 1 of the next row and wraps from the last row
@@ -497,16 +497,16 @@ Partial Public Class frmReportsPro
     End Sub
 
     Private Function IntegratePracticeToSQL(sSourceSQL As String, sPracticeName As String) As String
-        Dim strTemp As String
+        Dim intFrom As Integer
         Dim strSQL As String
         sSourceSQL = sSourceSQL.ToUpper
         If sSourceSQL.Contains("@PRACTICEDBNAME") Then Return sSourceSQL.Replace("@PRACTICEDBNAME", sPracticeName)
-        strTemp = sSourceSQL.IndexOf(" FROM ")
-        If strTemp = -1 Then Return ""
-        strSQL = sSourceSQL.Substring(strTemp + 6).Trim
+        intFrom = sSourceSQL.IndexOf(" FROM ")
+        If intFrom = -1 Then Return ""
+        strSQL = sSourceSQL.Substring(intFrom + 6).Trim
         ' A closing bracket in the name is doubled so it stays inside the bracket quoting. For
         ' example, "A]B" becomes "[A]]B]".
-        Return sSourceSQL.Substring(0, strTemp + 6) & "[" & Replace(sPracticeName, "]", "]]") & "].dbo." & strSQL
+        Return sSourceSQL.Substring(0, intFrom + 6) & "[" & Replace(sPracticeName, "]", "]]") & "].dbo." & strSQL
     End Function
 
     
