@@ -32,85 +32,83 @@ Public Class frmAddEditReportRanges
         Next
 
         If gloFormLoadModifier <> "" Then
-            With Me
-                Dim cmdSelect As New SqlClient.SqlCommand("SELECT * FROM CUSTOM_REPORT_RANGES WHERE UID=@UID", cnSQL)
-                Using cmdSelect
-                    cmdSelect.Parameters.AddWithValue("@UID", gloFormLoadModifier)
-                    Try
-                        Using rsData As SqlClient.SqlDataReader = cmdSelect.ExecuteReader
-                            Do While rsData.Read
-                                ' Formula wins over variables, and variables win over a plain
-                                ' field. The save step blanks the unused targets, so this order
-                                ' rebuilds the mode that was saved.
-                                If rsData("RANGE_FORMULA").ToString <> "" Then
-                                    optFormula.Checked = True
-                                    txtFormula.Text = rsData("RANGE_FORMULA").ToString
-                                ElseIf rsData("LEFT_VARIABLE").ToString <> "" Or rsData("RIGHT_VARIABLE").ToString <> "" Then
-                                    optVariables.Checked = True
-                                    txtLeftVariable.Text = rsData("LEFT_VARIABLE").ToString
-                                    txtRightVariable.Text = rsData("RIGHT_VARIABLE").ToString
-                                Else
-                                    ' RANGE_FIELD is stored as "table.field". It is split at the
-                                    ' first dot, so "ORDERS.DATE" gives "ORDERS" and "DATE". With
-                                    ' no dot, strTable stays empty and no table is picked here.
-                                    strFieldName = (rsData("RANGE_FIELD").ToString)
+            Dim cmdSelect As New SqlClient.SqlCommand("SELECT * FROM CUSTOM_REPORT_RANGES WHERE UID=@UID", cnSQL)
+            Using cmdSelect
+                cmdSelect.Parameters.AddWithValue("@UID", gloFormLoadModifier)
+                Try
+                    Using rsData As SqlClient.SqlDataReader = cmdSelect.ExecuteReader
+                        Do While rsData.Read
+                            ' Formula wins over variables, and variables win over a plain
+                            ' field. The save step blanks the unused targets, so this order
+                            ' rebuilds the mode that was saved.
+                            If rsData("RANGE_FORMULA").ToString <> "" Then
+                                optFormula.Checked = True
+                                txtFormula.Text = rsData("RANGE_FORMULA").ToString
+                            ElseIf rsData("LEFT_VARIABLE").ToString <> "" Or rsData("RIGHT_VARIABLE").ToString <> "" Then
+                                optVariables.Checked = True
+                                txtLeftVariable.Text = rsData("LEFT_VARIABLE").ToString
+                                txtRightVariable.Text = rsData("RIGHT_VARIABLE").ToString
+                            Else
+                                ' RANGE_FIELD is stored as "table.field". It is split at the
+                                ' first dot, so "ORDERS.DATE" gives "ORDERS" and "DATE". With
+                                ' no dot, strTable stays empty and no table is picked here.
+                                strFieldName = rsData("RANGE_FIELD").ToString
 
-                                    If strFieldName.Contains(".") Then
+                                If strFieldName.Contains(".") Then
 
-                                        strTable = strFieldName.Substring(0, strFieldName.IndexOf("."))
-                                        strFieldName = strFieldName.Substring(strFieldName.IndexOf(".") + 1)
-                                    End If
-
-                                    ' Both parts are bracketed unless they already are: "ORDERS"
-                                    ' becomes "[ORDERS]".
-                                    If strTable.Length > 0 Then
-                                        If Not strTable.StartsWith("[") Then
-                                            strTable = "[" & strTable
-                                        End If
-                                        If Not strTable.EndsWith("]") Then
-                                            strTable = strTable & "]"
-                                        End If
-                                    End If
-
-                                    If strFieldName.Length > 0 Then
-                                        If Not strFieldName.StartsWith("[") Then
-                                            strFieldName = "[" & strFieldName
-                                        End If
-
-                                        If Not strFieldName.EndsWith("]") Then
-                                            strFieldName = strFieldName & "]"
-                                        End If
-                                    End If
-
-                                    ' A table is selected only if the list holds the exact
-                                    ' upper-cased, bracketed name. Otherwise the first-table
-                                    ' default below applies.
-                                    If cboTables.Items.Contains(strTable.ToUpper) Then
-                                        cboTables.SelectedIndex = cboTables.Items.IndexOf(strTable.ToUpper)
-                                    End If
-
-                                    txtRangeField.Text = strFieldName.ToUpper
+                                    strTable = strFieldName.Substring(0, strFieldName.IndexOf("."))
+                                    strFieldName = strFieldName.Substring(strFieldName.IndexOf(".") + 1)
                                 End If
-                                txtRangeLabel.Text = rsData("RANGE_LABEL").ToString
-                                txtLookupSQL.Text = rsData("LOOKUP_SQL").ToString
-                                ' RANGE_TYPE is the combo index: 0 Textbox, 1 Standard Lookup, 2
-                                ' Date Lookup. Setting it also shows or hides the lookup SQL box.
-                                If Not IsDBNull(rsData("RANGE_TYPE")) Then cboRangeType.SelectedIndex = CInt(rsData("RANGE_TYPE").ToString)
-                                txtLeftParameter.Text = rsData("LEFT_PARAMETER").ToString
-                                txtRightParameter.Text = rsData("RIGHT_PARAMETER").ToString
-                                ' A non-empty UID makes the save an UPDATE. An empty UID makes it
-                                ' an INSERT.
-                                lblUID.Text = rsData("UID").ToString
-                            Loop
 
-                        End Using
-                    Catch ex As Exception
-                        ' Returning here skips the default table selection and the OK reset below.
-                        MsgBox(ex.Message)
-                        Return
-                    End Try
-                End Using
-            End With
+                                ' Both parts are bracketed unless they already are: "ORDERS"
+                                ' becomes "[ORDERS]".
+                                If strTable.Length > 0 Then
+                                    If Not strTable.StartsWith("[") Then
+                                        strTable = "[" & strTable
+                                    End If
+                                    If Not strTable.EndsWith("]") Then
+                                        strTable = strTable & "]"
+                                    End If
+                                End If
+
+                                If strFieldName.Length > 0 Then
+                                    If Not strFieldName.StartsWith("[") Then
+                                        strFieldName = "[" & strFieldName
+                                    End If
+
+                                    If Not strFieldName.EndsWith("]") Then
+                                        strFieldName = strFieldName & "]"
+                                    End If
+                                End If
+
+                                ' A table is selected only if the list holds the exact
+                                ' upper-cased, bracketed name. Otherwise the first-table
+                                ' default below applies.
+                                If cboTables.Items.Contains(strTable.ToUpper) Then
+                                    cboTables.SelectedIndex = cboTables.Items.IndexOf(strTable.ToUpper)
+                                End If
+
+                                txtRangeField.Text = strFieldName.ToUpper
+                            End If
+                            txtRangeLabel.Text = rsData("RANGE_LABEL").ToString
+                            txtLookupSQL.Text = rsData("LOOKUP_SQL").ToString
+                            ' RANGE_TYPE is the combo index: 0 Textbox, 1 Standard Lookup, 2
+                            ' Date Lookup. Setting it also shows or hides the lookup SQL box.
+                            If Not IsDBNull(rsData("RANGE_TYPE")) Then cboRangeType.SelectedIndex = CInt(rsData("RANGE_TYPE").ToString)
+                            txtLeftParameter.Text = rsData("LEFT_PARAMETER").ToString
+                            txtRightParameter.Text = rsData("RIGHT_PARAMETER").ToString
+                            ' A non-empty UID makes the save an UPDATE. An empty UID makes it
+                            ' an INSERT.
+                            lblUID.Text = rsData("UID").ToString
+                        Loop
+
+                    End Using
+                Catch ex As Exception
+                    ' Returning here skips the default table selection and the OK reset below.
+                    MsgBox(ex.Message)
+                    Return
+                End Try
+            End Using
         End If
         ' Choosing a table fires SelectedIndexChanged, which starts loading the column
         ' autocomplete.
@@ -353,9 +351,9 @@ Public Class frmAddEditReportRanges
             ' left parameter, right parameter, type, left variable, right variable. Any missing
             ' trailing values leave the cleared defaults.
             strValues = gloLookupResult.Split(Convert.ToChar(30))
-            txtRangeLabel.Text = strValues(0).ToString
+            txtRangeLabel.Text = strValues(0)
             If UBound(strValues) > 0 Then
-                strFieldName = strValues(1).ToString.ToUpper
+                strFieldName = strValues(1).ToUpper
 
                 If strFieldName.Contains(".") Then
                     strTable = strFieldName.Substring(0, strFieldName.IndexOf("."))
@@ -388,9 +386,9 @@ Public Class frmAddEditReportRanges
 
                 txtRangeField.Text = strFieldName.ToUpper
             End If
-            If UBound(strValues) > 1 Then txtLookupSQL.Text = strValues(2).ToString
-            If UBound(strValues) > 2 Then txtLeftParameter.Text = strValues(3).ToString
-            If UBound(strValues) > 3 Then txtRightParameter.Text = strValues(4).ToString
+            If UBound(strValues) > 1 Then txtLookupSQL.Text = strValues(2)
+            If UBound(strValues) > 2 Then txtLeftParameter.Text = strValues(3)
+            If UBound(strValues) > 3 Then txtRightParameter.Text = strValues(4)
             If UBound(strValues) > 4 Then
                 If IsNumeric(strValues(5)) Then
                     cboRangeType.SelectedIndex = CInt(strValues(5))

@@ -53,7 +53,6 @@ Public Class frmExportReports
                 ' Keeps the trailing backslash, so a file name can be appended directly.
                 FilePath = sExportPath.Substring(0, sExportPath.LastIndexOf("\") + 1)
                 Dim filesToZip As New List(Of String)
-                Dim fileToZip As String
                 Dim sColumns As String = ""
                 For X = 0 To lstReports.CheckedItems.Count - 1
                     sRptFileName = ""

@@ -13,13 +13,12 @@ Partial Public Class frmReportsPro
 
     Private Function GetTableName(ByVal sInput As String) As String
 
-        Dim sOriginal As String = sInput
         Dim i As Integer
 
         Dim sArray() As String
         Dim sReturnValue As String
 
-        sArray = sOriginal.Split(" "c)
+        sArray = sInput.Split(" "c)
 
         sReturnValue = ""
         i = 0
@@ -85,7 +84,7 @@ Partial Public Class frmReportsPro
     Private Sub tmrSetReport_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tmrSetReport.Tick
         tmrSetReport.Enabled = False
 
-        If cboReport.Items.Count() > 0 Then
+        If cboReport.Items.Count > 0 Then
             cboReport.SelectedIndex = 0
         End If
     End Sub
@@ -112,7 +111,7 @@ Partial Public Class frmReportsPro
 
             Dim intTempINT As Integer = 0
 
-            Dim c As Integer = Nothing
+            Dim c As Integer
             Dim RecordNumber As Integer = 0
             Dim intSheetCount As Integer = 0
 
@@ -230,7 +229,7 @@ Partial Public Class frmReportsPro
 
             Dim intTempINT As Integer = 0
 
-            Dim c As Integer = Nothing
+            Dim c As Integer
             Dim RecordNumber As Integer = 0
             Dim intSheetCount As Integer = 0
 
@@ -256,7 +255,7 @@ Partial Public Class frmReportsPro
                             ' Write the headers. Use the GetName method of the
                             ' reader object to extract the column names
                             For colIndex = 0 To drList.FieldCount - 1
-                                xlWorksheet.Cells(rowIndex, colIndex) = New Cell(drList.GetName(colIndex).ToString)
+                                xlWorksheet.Cells(rowIndex, colIndex) = New Cell(drList.GetName(colIndex))
                             Next
                             ' As we use rowIndex to save the column headers, we need to
                             ' proceed to the next row before we write the data itself.

@@ -17,7 +17,6 @@ Partial Public Class frmReportsPro
         Dim strRangeEnd As String = ""
         Dim strRangeStart As String = ""
         Dim dtOriginalTable As DataTable = New DataTable("Table")
-        Dim dtNewTable As DataTable = New DataTable("Table2")
         Dim rsSchema As DataTable
         Dim sReportsProDBName As String = cnSQL.Database
         Dim column As DataColumn
@@ -231,7 +230,7 @@ Partial Public Class frmReportsPro
                     For l = 0 To listVariables.Count - 1
                         ' ReplaceVariables uppercases the parameter names, so they match only SQL
                         ' already uppercased by CleanSQL or InsertWhereClause2.
-                        strSourceSQL = ReplaceVariables(strSourceSQL, listVariables(l).ToString)
+                        strSourceSQL = ReplaceVariables(strSourceSQL, listVariables(l))
                     Next
                 End If
 
@@ -322,7 +321,7 @@ Partial Public Class frmReportsPro
             If sWhereClause <> "" Then strSourceSQL = InsertWhereClause2(strSourceSQL, sWhereClause)
             If listVariables.Count > 0 Then
                 For l = 0 To listVariables.Count - 1
-                    strSourceSQL = ReplaceVariables(strSourceSQL, listVariables(l).ToString)
+                    strSourceSQL = ReplaceVariables(strSourceSQL, listVariables(l))
                 Next
             End If
 
@@ -430,7 +429,7 @@ Partial Public Class frmReportsPro
             InsertWhereClause = InsertWhereClause.Replace(";", "")
         End If
     End Function
-    Private Function ReplaceVariables(ByVal sSourceSQL As String, ByVal sV As String) As String
+    Private Function ReplaceVariables(ByVal sSourceSQL As String, ByVal sVariable As String) As String
         'These are the variables we need to look for:
         ' SET @DateRangeStart
         ' SET @DateRangeEnd
@@ -447,11 +446,10 @@ Partial Public Class frmReportsPro
         ' SET @NumberRangeCutoffEnd
         ' Numeric day range variables will have a form that is the same as the date range variables, but the dates entered will
         ' be numeric ranges instead.  Therefore, this routine will deal with ranges of any kind after extracting them from the string.
-        Dim strOriginal As String = sV
         'The goal is to find the appropriate variables in the source string and replace the @variable name with the actual value.
         Dim strStartValue As String, strEndValue As String, strStartParameter As String, strEndParameter As String
         ReplaceVariables = ""
-        Dim strFields() As String = strOriginal.Split(Chr(30))
+        Dim strFields() As String = sVariable.Split(Chr(30))
         strStartValue = "" : strEndValue = "" : strStartParameter = "" : strEndParameter = ""
 
         ' A usable entry has four Chr(30)-separated fields: start value, end value, then the start
@@ -459,10 +457,10 @@ Partial Public Class frmReportsPro
         ' fewer fields the SQL is returned unchanged.
         If UBound(strFields) < 3 Then Return sSourceSQL 'something is not right
 
-        strStartValue = strFields(0).ToString.Trim
-        strEndValue = strFields(1).ToString.Trim
-        strStartParameter = strFields(2).ToString.Trim.ToUpper
-        strEndParameter = strFields(3).ToString.Trim.ToUpper
+        strStartValue = strFields(0).Trim
+        strEndValue = strFields(1).Trim
+        strStartParameter = strFields(2).Trim.ToUpper
+        strEndParameter = strFields(3).Trim.ToUpper
 
         ' String.Replace is case-sensitive and replaces every occurrence. A parameter name that is
         ' the start of a longer name also rewrites that longer name.
@@ -504,7 +502,7 @@ Partial Public Class frmReportsPro
         End If
 
         For z = 0 To UBound(asParts)
-            If asParts(z).ToString.Trim.Length > 0 Then
+            If asParts(z).Trim.Length > 0 Then
                 If asParts(z).Contains("].[") And strMiddle.Contains(" FROM ") Then
                     'Need to find out which portion of the statement it is part of:
                     sTable = asParts(z).Substring(0, asParts(z).IndexOf("].["))

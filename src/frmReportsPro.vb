@@ -52,7 +52,6 @@ Partial Public Class frmReportsPro
    
     Private Sub cboReport_SelectedIndexChanged(sender As System.Object, e As System.EventArgs) Handles cboReport.SelectedIndexChanged
         Dim objBorder As DataGridViewAdvancedBorderStyle = New DataGridViewAdvancedBorderStyle()
-        Dim mask2 As DataGridViewAdvancedBorderStyle = New DataGridViewAdvancedBorderStyle()
         Dim drwNew As DataGridViewRow
         Dim bImage As Bitmap = New Bitmap(1, 1)
         Dim objStyle As DataGridViewCellStyle = New DataGridViewCellStyle
@@ -179,7 +178,7 @@ Partial Public Class frmReportsPro
                                 If Not IsDBNull(dr.Item("RANGE_TYPE")) Then
                                     lbl = New Label
                                     lbl.AutoSize = True
-                                    lbl.Name() = "lblRange" & iCtr
+                                    lbl.Name = "lblRange" & iCtr
                                     lbl.Left = 20
                                     lbl.Top = iTop
                                     lbl.Text = dr.Item("RANGE_LABEL").ToString
@@ -198,7 +197,7 @@ Partial Public Class frmReportsPro
                                     tabRanges.Controls.Add(lbl)
                                     lbl = New Label
                                     lbl.AutoSize = True
-                                    lbl.Name() = "lblFromTo" & iCtr
+                                    lbl.Name = "lblFromTo" & iCtr
                                     lbl.Left = 270
                                     lbl.Top = iTop
                                     lbl.Text = "-"
@@ -209,9 +208,9 @@ Partial Public Class frmReportsPro
                                         ' variables, and "txt" marks the rest. The lookup handler
                                         ' tries "txt" first and then "txV".
                                         If dr.Item("LEFT_VARIABLE").ToString <> "" Or dr.Item("RIGHT_VARIABLE").ToString <> "" Then
-                                            mtxt.Name() = "txVDL" & iCtr
+                                            mtxt.Name = "txVDL" & iCtr
                                         Else
-                                            mtxt.Name() = "txtDL" & iCtr
+                                            mtxt.Name = "txtDL" & iCtr
                                         End If
                                         mtxt.Left = 170
                                         mtxt.Top = iTop
@@ -222,9 +221,9 @@ Partial Public Class frmReportsPro
                                         tabRanges.Controls.Add(mtxt)
                                         mtxt = New MaskedTextBox()
                                         If dr.Item("LEFT_VARIABLE").ToString <> "" Or dr.Item("RIGHT_VARIABLE").ToString <> "" Then
-                                            mtxt.Name() = "txVDR" & iCtr
+                                            mtxt.Name = "txVDR" & iCtr
                                         Else
-                                            mtxt.Name() = "txtDR" & iCtr
+                                            mtxt.Name = "txtDR" & iCtr
                                         End If
                                         mtxt.Left = 290
                                         mtxt.Top = iTop
@@ -236,9 +235,9 @@ Partial Public Class frmReportsPro
                                     Else
                                         txt = New TextBox()
                                         If dr.Item("LEFT_VARIABLE").ToString <> "" Or dr.Item("RIGHT_VARIABLE").ToString <> "" Then
-                                            txt.Name() = "txVTL" & iCtr
+                                            txt.Name = "txVTL" & iCtr
                                         Else
-                                            txt.Name() = "txtTL" & iCtr
+                                            txt.Name = "txtTL" & iCtr
                                         End If
                                         ' Layout: left box at 170 to 240, its button at 239, the
                                         ' dash at 270, the right box at 290 to 360, and its button
@@ -253,9 +252,9 @@ Partial Public Class frmReportsPro
                                         tabRanges.Controls.Add(txt)
                                         txt = New TextBox()
                                         If dr.Item("LEFT_VARIABLE").ToString <> "" Or dr.Item("RIGHT_VARIABLE").ToString <> "" Then
-                                            txt.Name() = "txVTR" & iCtr
+                                            txt.Name = "txVTR" & iCtr
                                         Else
-                                            txt.Name() = "txtTR" & iCtr
+                                            txt.Name = "txtTR" & iCtr
                                         End If
                                         txt.Left = 290
                                         txt.Top = iTop
@@ -392,7 +391,7 @@ Partial Public Class frmReportsPro
             cellDate.Value = Format$(cal.SelectionStart, "MM/dd/yyyy")
             Exit Sub
         End If
-        txtDate.Text = Format$(cal.SelectionStart, "MM/dd/yyyy").ToString
+        txtDate.Text = Format$(cal.SelectionStart, "MM/dd/yyyy")
         txtDate.Focus()
         txtDate.SelectAll()
     End Sub
@@ -426,9 +425,7 @@ Partial Public Class frmReportsPro
         Dim cmd As Button
         Dim ictr As Integer
         Dim strSQL As String = ""
-        Dim iTemp As Integer
         cmd = CType(sender, Button)
-        iTemp = -1
         ' The fourth character of the button name picks the action: "D" opens the calendar and "T"
         ' opens the lookup. The text box is found by swapping the "cmd" prefix for "txt" or "txV".
         ' For example, "cmdDL3" finds "txtDL3" or "txVDL3", and "cmdTR5" finds "txtTR5" or

@@ -40,13 +40,13 @@ Public Class frmRptViewer
             crd.SetDataSource(dsReport)
 
             ' Each entry holds a parameter name and its value, separated by Chr(30).
-            If gloRptParameters Is Nothing = False Then
+            If gloRptParameters IsNot Nothing Then
                 For I = 0 To UBound(gloRptParameters)
 
-                    If gloRptParameters(I) Is Nothing = False Then
-                        If gloRptParameters(I).ToString <> "" Then
+                    If gloRptParameters(I) IsNot Nothing Then
+                        If gloRptParameters(I) <> "" Then
 
-                            parValues = gloRptParameters(I).ToString.Split(Chr(30))
+                            parValues = gloRptParameters(I).Split(Chr(30))
 
                             If crd.ParameterFields.Count > 0 Then
                                 For x = 0 To crd.ParameterFields.Count - 1
@@ -54,7 +54,7 @@ Public Class frmRptViewer
                                     ' matching field gets the value. An entry with no separator
                                     ' fails on parValues(1) and ends up in the Catch.
                                     If crd.ParameterFields(x).Name.ToUpper = parValues(0).ToUpper Then
-                                        crd.SetParameterValue(x, parValues(1).ToString)
+                                        crd.SetParameterValue(x, parValues(1))
                                         Exit For
                                     End If
                                 Next
