@@ -7,7 +7,7 @@ Imports System.Security.Cryptography
 ''' </summary>
 Module modGlobals
     ''' <summary>
-    ''' The one connection the forms share; it is left on gloReportsProDBName between jobs.
+    ''' The one connection the forms share; it is left on gloReportsProDBName between uses.
     ''' </summary>
     Public cnSQL As SqlConnection
     Public gloReportsProDBName As String = "ReportsPro"

@@ -3,7 +3,7 @@ Option Explicit On
 
 Namespace My
 
-    'The start: frmReportsPro is the main form.
+    'frmReportsPro is the main form.
     Partial Friend Class MyApplication
 
         <Global.System.Diagnostics.DebuggerStepThroughAttribute()> _
