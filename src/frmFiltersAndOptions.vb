@@ -97,7 +97,7 @@ Public Class frmFiltersAndOptions
 
     Private Sub txtInsuranceAdd_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles txtInsuranceAdd.KeyDown
 
-        If e.KeyCode = Keys.Enter Or e.KeyValue = 118 Then
+        If e.KeyCode = Keys.Enter Or e.KeyCode = Keys.F7 Then
 
             ' Commas are stripped so a typed comma cannot split the list. Only codes in the loaded
             ' list are appended.

@@ -478,7 +478,7 @@ Partial Public Class frmReportsPro
     Private Function InsertWhereClause2(ByVal sMainSQL As String, ByVal sWhereParts As String) As String
         Dim x As Integer, z As Integer
         Dim strBeginning As String = "", strMiddle As String = "", strEnd As String = "", sClause As String = ""
-        Dim asParts As String() = sWhereParts.Split(Chr(124))
+        Dim asParts As String() = sWhereParts.Split("|"c)
         Dim sTable As String = "", EndSQL As Integer = -1
 
         sMainSQL = sMainSQL.ToUpper.Replace(";", "")

@@ -204,9 +204,8 @@ Partial Public Class frmReportsProAdmin
         If txtSQL.Text <> "" Then My.Computer.Clipboard.SetText(txtSQL.Text)
     End Sub
     Private Sub cmdDeleteCrystal_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdDeleteCrystal.Click
-        ' OkCancel (1) plus AbortRetryIgnore (2) add up to YesNoCancel (3), which is why the
-        ' answer is compared with Yes; DefaultButton3 makes Cancel the default.
-        If MsgBox("Are you sure you wish to delete the crystal reports rpt file permanently from this report?", MsgBoxStyle.DefaultButton3 + MsgBoxStyle.OkCancel + MsgBoxStyle.AbortRetryIgnore, "Confirm Delete") = MsgBoxResult.Yes Then
+        ' DefaultButton3 makes Cancel the default.
+        If MsgBox("Are you sure you wish to delete the crystal reports rpt file permanently from this report?", MsgBoxStyle.DefaultButton3 + MsgBoxStyle.YesNoCancel, "Confirm Delete") = MsgBoxResult.Yes Then
             ' Clears only the attached layout columns; the report's SQL, options, ranges and views
             ' are kept.
             Using cmddelete As New SqlClient.SqlCommand("UPDATE [CUSTOM_REPORTS] SET [Report_File_Name]= '', [Report_File_Data] = NULL, [Report_File_Size] = 0, [Report_File_Modified] = NULL WHERE REPORTID = @QCODE", cnSQL)
