@@ -9,7 +9,7 @@ Partial Public Class frmReportsPro
 #End Region
 #Region "Routines"
     Private Sub RunReport(ByVal sOutput As String, Optional ByVal sExportFileName As String = "")
-        'sOutput MUST be 'Print','Screen','Excel' or 'CSV'
+        'sOutput MUST be 'Print','Preview','Excel' or 'CSV'
         Dim strSourceSQL As String = ""
         Dim sSQLStatement As String = ""
         Dim strFileName As String = ""
